@@ -1,0 +1,35 @@
+Imports WELROVO.Windows.Data
+
+Namespace UI.Controls
+Partial Class ctlDisplayDB
+    Inherits DataBoundControl
+
+    'Overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+
+    'Required by the Windows.Forms Form Designer
+    Private components As System.ComponentModel.IContainer
+    'NOTE: The following procedure is required by the Windows.Forms Form Designer
+    'It can be modified using the Windows.Forms Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        '
+        'ctlDisplayDB
+        '
+        Me.Name = "ctlDisplayDB"
+        Me.Size = New System.Drawing.Size(120, 80)
+
+    End Sub
+
+End Class
+End Namespace
