@@ -64,8 +64,8 @@ Public Module IniFile
             If FileExists(sTestFileName) Then
                 sRetVal = sTestFileName
             End If
-            Return sRetVal
         End If
+        Return sRetVal
     End Function
 
 End Module
