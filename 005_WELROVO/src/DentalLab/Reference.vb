@@ -420,9 +420,26 @@ Namespace DentalLab
 
     <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://welrovo.net/WebServices/")>  _
     Public Class LabOrder
+
+        ''' <summary>The service's number for the order, given by Start.</summary>
+        Public ID As Integer
+
+        Public ClientID As String
+
+        Public Number As String
     End Class
 
     <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://welrovo.net/WebServices/")>  _
     Public Class Person
+
+        Public ClientID As String
+
+        Public FirstName As String
+
+        Public LastName As String
+
+        Public BirthDay As Date
+
+        Public Gender As String
     End Class
 End Namespace

@@ -82,6 +82,7 @@ Public NotInheritable Class LabCase : Inherits BaseCOMObject : Implements IBaseC
         ' use _DentalLabService without a null check.
         _DentalLabService = New WELROVO.Windows.Web.Services.DentalLab
         _AuthHeader = New WELROVO.Windows.Web.Services.AuthorizationHeader
+        _DentalLabService.AuthorizationHeaderValue = _AuthHeader
     End Sub
 
     ''' <summary>
@@ -272,14 +273,33 @@ Public NotInheritable Class LabCase : Inherits BaseCOMObject : Implements IBaseC
 #Region "  Properties From xDentalLabService.vb "
 
     Public Function GetOrder(ByVal OrderNum As String) As Order
-        Return Nothing
+        Dim Description As String = Nothing
+        Dim StatusDate As DateTime
+        Dim Status As LabCaseStatus = GetOrderStatus(OrderNum, Description, StatusDate)
+        If Description Is Nothing Then Return Nothing
+        Dim Ret As New Order
+        Ret.ServerID = OrderNum
+        Ret.Status = Status.ToString()
+        If Status = LabCaseStatus.SendToLab Then Ret.DateSubmitted = StatusDate
+        Return Ret
     End Function
 
+    ''' <summary>
+    ''' From CheckStatus's text "Status|description|date": an unknown order gives Unspecified and
+    ''' leaves StatusDescription and StatusDate as they are.
+    ''' </summary>
     Public Function GetOrderStatus(ByVal OrderNum As String, _
                                    ByRef StatusDescription As String, _
                                    ByRef StatusDate As DateTime) As LabCaseStatus
 
-        Return Nothing
+        Dim Text As String = _DentalLabService.CheckStatus(CInt(OrderNum))
+        Dim Ret As LabCaseStatus = LabCaseStatus.Unspecified
+        If Text Is Nothing Then Return Ret
+        Dim Parts() As String = (Text & "||").Split("|"c)
+        [Enum].TryParse(Parts(0), Ret)
+        StatusDescription = Parts(1)
+        If Parts(2) <> "" Then StatusDate = System.Xml.XmlConvert.ToDateTime(Parts(2), System.Xml.XmlDateTimeSerializationMode.RoundtripKind)
+        Return Ret
     End Function
 
     ''' <summary>

@@ -449,13 +449,13 @@ Namespace WELROVO.Windows.Data
                         s = ""
                         ' The Guid type converter decides whether the stored value is a usable
                         ' GUID. Null or unconvertible values fall back to Guid.Empty.
-                        If Not IsDBNull(OleDBDR.Item("LicGUIDR")) AndAlso TypeDescriptor.GetConverter(_DatabaseLocalGUID).IsValid(OleDBDR.Item("LicGUIDR")) Then
+                        If Not IsDBNull(OleDBDR.Item("LicGUIDR")) AndAlso TypeDescriptor.GetConverter(_DatabaseLocalGUID).IsValid(OleDBDR.Item("LicGUIDR").ToString) Then
                             s = CType(OleDBDR.Item("LicGUIDR"), Guid).ToString
                             _DatabaseRemoteGUID = New Guid(s)
                         Else
                             _DatabaseRemoteGUID = System.Guid.Empty
                         End If
-                        If Not IsDBNull(OleDBDR.Item("LicGUIDL")) AndAlso TypeDescriptor.GetConverter(_DatabaseLocalGUID).IsValid(OleDBDR.Item("LicGUIDL")) Then
+                        If Not IsDBNull(OleDBDR.Item("LicGUIDL")) AndAlso TypeDescriptor.GetConverter(_DatabaseLocalGUID).IsValid(OleDBDR.Item("LicGUIDL").ToString) Then
                             s = CType(OleDBDR.Item("LicGUIDL"), Guid).ToString
                             _DatabaseLocalGUID = New Guid(s)
                         Else

@@ -183,20 +183,78 @@ Namespace WELROVO.Windows.Web.Services
             Me.Invoke("SetLastConnection", New Object(-1) {})
         End Sub
         
-        Public Function AddDocument(ByVal ord As Interop.Order, ByVal Attachement() As Byte, ByVal arg As Interop.LabCase.SendOrderEventArgs, ByVal Cancel As Boolean) As Boolean
+        ' The order SendOrder is sending (the service's copy from Start), and the size of the
+        ' chunks AddDocument and AddImage send in one call.
+        Private _LabOrder As Global.DentalLab.LabOrder
+        Private Const ChunkSize As Integer = 16384
+
+        ''' <summary>
+        ''' The order calls go through the DentalLab.DentalLab client, at this client's Url and with
+        ''' its header.
+        ''' </summary>
+        Private Function OrderService() As Global.DentalLab.DentalLab
+            Dim Service As New Global.DentalLab.DentalLab
+            Service.Url = Me.Url
+            If AuthorizationHeaderValue IsNot Nothing Then
+                Service.AuthorizationHeaderValue = New Global.DentalLab.AuthorizationHeader
+                For Each F As System.Reflection.FieldInfo In GetType(AuthorizationHeader).GetFields()
+                    GetType(Global.DentalLab.AuthorizationHeader).GetField(F.Name).SetValue(Service.AuthorizationHeaderValue, F.GetValue(AuthorizationHeaderValue))
+                Next
+            End If
+            Return Service
+        End Function
+
+        ''' <summary>
+        ''' Sends the next chunk of Data (CurrentNumber of TotalNumber bytes sent; a stage starts
+        ''' where the last one ended). True while there is more; a refused chunk cancels.
+        ''' </summary>
+        Private Function SendChunk(ByVal Data() As Byte, ByRef arg As Interop.LabCase.SendOrderEventArgs, ByRef Cancel As Boolean, ByVal Send As Func(Of Byte(), Boolean)) As Boolean
+            If arg.CurrentNumber >= arg.TotalNumber Then arg.CurrentNumber = 0
+            arg.TotalNumber = If(Data Is Nothing, 0, Data.Length)
+            Dim Count As Integer = Math.Min(ChunkSize, arg.TotalNumber - arg.CurrentNumber)
+            If Count > 0 Then
+                Dim Chunk(Count - 1) As Byte
+                Array.Copy(Data, arg.CurrentNumber, Chunk, 0, Count)
+                If Not Send(Chunk) Then
+                    Cancel = True
+                    Return False
+                End If
+                arg.CurrentNumber += Count
+            End If
+            Return arg.CurrentNumber < arg.TotalNumber
+        End Function
+
+        Public Function AddDocument(ByVal ord As Interop.Order, ByVal Attachement() As Byte, ByRef arg As Interop.LabCase.SendOrderEventArgs, ByRef Cancel As Boolean) As Boolean
+            Return SendChunk(Attachement, arg, Cancel, Function(Chunk) OrderService().AddDocument(_LabOrder.ID, Chunk))
+        End Function
+        
+        Public Function AddImage(ByVal pat As Interop.Patient, ByVal AttachedImage() As Byte, ByRef arg As Interop.LabCase.SendOrderEventArgs, ByRef Cancel As Boolean) As Boolean
+            Return SendChunk(AttachedImage, arg, Cancel, Function(Chunk) OrderService().AddImage(_LabOrder.ID, Chunk))
+        End Function
+        
+        Public Function SubmitOrder(ByVal ord As Interop.Order, ByRef arg As Interop.LabCase.SendOrderEventArgs, ByRef Cancel As Boolean) As Boolean
+            arg.TotalNumber = 1
+            arg.CurrentNumber = 0
+            If Not OrderService().Submit(_LabOrder.ID) Then Return False
+            arg.CurrentNumber = 1
             Return True
         End Function
         
-        Public Function AddImage(ByVal pat As Interop.Patient, ByVal AttachedImage() As Byte, ByVal arg As Interop.LabCase.SendOrderEventArgs, ByVal Cancel As Boolean) As Boolean
-            Return True
-        End Function
-        
-        Public Function SubmitOrder(ByVal ord As Interop.Order, ByVal arg As Interop.LabCase.SendOrderEventArgs, ByVal Cancel As Boolean) As Boolean
-            Return True
-        End Function
-        
-        Public Function StartOrder(ByVal ord As Interop.Order, ByVal pat As Interop.Patient, ByVal arg As Interop.LabCase.SendOrderEventArgs, ByVal Cancel As Boolean) As Boolean
-            Return True
+        ''' <summary>
+        ''' Two calls: Start with the order (its ServerID comes back), then AddPatient.
+        ''' </summary>
+        Public Function StartOrder(ByVal ord As Interop.Order, ByVal pat As Interop.Patient, ByRef arg As Interop.LabCase.SendOrderEventArgs, ByRef Cancel As Boolean) As Boolean
+            If arg.CurrentNumber >= arg.TotalNumber Then arg.CurrentNumber = 0
+            arg.TotalNumber = 2
+            If arg.CurrentNumber = 0 Then
+                _LabOrder = OrderService().Start(New Global.DentalLab.LabOrder With {.ClientID = ord.ClientID, .Number = ord.Number})
+                ord.ServerID = CStr(_LabOrder.ID)
+            ElseIf Not OrderService().AddPatient(_LabOrder.ID, New Global.DentalLab.Person With {.ClientID = pat.ClientID, .FirstName = pat.FirstName, .LastName = pat.LastName, .BirthDay = pat.BirthDay, .Gender = pat.Gender.ToString()}) Then
+                Cancel = True
+                Return False
+            End If
+            arg.CurrentNumber += 1
+            Return arg.CurrentNumber < arg.TotalNumber
         End Function
     End Class
     
