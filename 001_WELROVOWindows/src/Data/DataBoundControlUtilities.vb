@@ -108,7 +108,7 @@ Namespace Data
                     ' same column overrides it.
                     If .DBSearchColumn <> "" Then DBRow(.DBSearchColumn) = .DBSearchValue
                     SaveBoundFieldsToDatabase(WinForm.Controls, DBRow)
-                    If DBTable.Rows.Count = 0 Then
+                    If DBRow.RowState = DataRowState.Detached Then
                         DBTable.Rows.Add(DBRow)
                     End If
                     ' Only added or modified rows are sent, so an unchanged row causes no

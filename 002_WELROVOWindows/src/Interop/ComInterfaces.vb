@@ -311,6 +311,7 @@ Namespace Interop
         End Sub
 
         Public Sub Close() Implements ICheckOut.Close
+            objCheckOut.Close()
         End Sub
 
 

@@ -150,8 +150,8 @@ Namespace UI
 		''' location is empty, and returns True after the dialog closes.
 		''' </summary>
 		Public Function ShowCheckOutDialog(ByVal Owner As System.Windows.Forms.IWin32Window) As Boolean
+			Init_frmCheckOut(frmCheckOut)
 			Dim frm As fCheckOut = frmCheckOut
-			Init_frmCheckOut(frm)
 			Me.PatientID = PatientID
 			If Me.PatientID = 0 Then Return False
 			If Me.DataLocation = "" Then Return False
@@ -187,8 +187,8 @@ Namespace UI
 
 			frm.ResumeLayout(True)
 			frm.LockWindow = False
-			frm.ShowDialog()
-			Cleanup_frmCheckOut(frm)
+			frm.ShowDialog(Owner)
+			Cleanup_frmCheckOut(frmCheckOut)
 			Return True
 		End Function
 

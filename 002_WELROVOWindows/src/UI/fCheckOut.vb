@@ -561,11 +561,12 @@ Partial Friend Class fCheckOut
                 SetCursor(Cursors.WaitCursor)
                 LockWindow = True
 
-                With CurrentStep
-                    'Display the new Data
-                    If (.ViewerPage.SupportedOps And SupportedOperations.Data) <> 0 Then
-                        .ViewerPage.DisplayData(_PatientID, DataLocation)
+                For Each TaskStep As CheckInOutStep In _Steps
+                    If (TaskStep.ViewerPage.SupportedOps And SupportedOperations.Data) <> 0 Then
+                        TaskStep.ViewerPage.DisplayData(_PatientID, DataLocation)
                     End If
+                Next
+                With CurrentStep
 
                     'Display the new Data
                     If (.EditorPage.SupportedOps And SupportedOperations.Data) <> 0 Then

@@ -15,6 +15,15 @@ Public Enum FormatTypes
     CurrencyValue
     DateValue
     State
+    Name
+    ' The check-out designers' names for the formats above
+    Phone = PhoneNumber
+    SSN = SocialSecurityNumber
+    Email = EmailAddress
+    Zip = ZipCode
+    [Date] = DateValue
+    State_TX = State
+    Currency = CurrencyValue
 End Enum
 
 ''' <summary>

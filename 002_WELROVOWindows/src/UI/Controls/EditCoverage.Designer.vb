@@ -15,8 +15,8 @@ Partial Class EditCoverage
         MyBase.Dispose(disposing)
     End Sub
 
-    Friend WithEvents stName As WELROVO.Windows.UI.SectionTitle
-    Friend WithEvents stContact As WELROVO.Windows.UI.SectionTitle
+    Friend WithEvents stName As WELROVO.Windows.UI.Controls.SectionTitle
+    Friend WithEvents stContact As WELROVO.Windows.UI.Controls.SectionTitle
     Friend WithEvents lnkGotoPatientInfo As System.Windows.Forms.LinkLabel
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
@@ -70,8 +70,8 @@ Partial Class EditCoverage
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-        Me.stName = New WELROVO.Windows.UI.SectionTitle()
-        Me.stContact = New WELROVO.Windows.UI.SectionTitle()
+        Me.stName = New WELROVO.Windows.UI.Controls.SectionTitle()
+        Me.stContact = New WELROVO.Windows.UI.Controls.SectionTitle()
         Me.lnkGotoPatientInfo = New System.Windows.Forms.LinkLabel()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.Label10 = New System.Windows.Forms.Label()

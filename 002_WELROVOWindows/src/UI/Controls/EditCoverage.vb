@@ -368,7 +368,7 @@ Friend NotInheritable Class EditCoverage
         If CloseConnection Then Connection.Open()
 
         'Primary Patient
-        If cboPriCov.SelectedItem IsNot Nothing Then
+        If cboPriCov.SelectedIndex > 0 Then
 
             ' The base SaveData runs whatever GetUpdateCommand returns. Each SetUpdateCommand must
             ' therefore come directly before its MyBase.SaveData call.
@@ -384,7 +384,7 @@ Friend NotInheritable Class EditCoverage
             MyBase.SaveData(RecordID)
 
             ' Secondary values are written only inside the primary branch.
-            If cboSecCov.SelectedItem IsNot Nothing Then
+            If cboSecCov.SelectedIndex > 0 Then
                 'Secondary Patient
                 Me.SetUpdateCommand(UpdateCommands.SecondaryPatient)
                 MyBase.SaveData(RecordID)
@@ -402,7 +402,7 @@ Friend NotInheritable Class EditCoverage
 
         'Close the Connection if it was opened here
         If CloseConnection Then Connection.Close()
-
+        Return True
 
     End Function
     Private Sub SetupDisplay()

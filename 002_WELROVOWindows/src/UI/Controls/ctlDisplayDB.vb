@@ -83,8 +83,8 @@ Friend Class ctlDisplayDB
     ' contains enumerated types that represent 
     ' those events that are handled 
     ' at the designer time
-    Protected _ExposedEvents As WELROVO.Windows.UI.HandledEvents
-    Public ReadOnly Property ExposedEvents() As WELROVO.Windows.UI.HandledEvents
+    Protected _ExposedEvents As HandledEvents
+    Public ReadOnly Property ExposedEvents() As HandledEvents
         Get
             Return _ExposedEvents
         End Get

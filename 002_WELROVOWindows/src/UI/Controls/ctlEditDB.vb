@@ -161,7 +161,7 @@ Namespace UI.Controls
             ' save runs.
             Me.DataLocation = DataLocation
             Me.RecordID = RecordID
-            Return MyBase.SaveData(RecordID)
+            Return SaveData(RecordID)
         End Function
 
         Public Overridable Function UpdateDataAsync(ByVal RecordID As Integer, ByVal DataLocation As String) As Boolean
