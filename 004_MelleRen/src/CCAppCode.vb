@@ -1,5 +1,5 @@
-Imports MelleRen.CodeModules.IniFile
-Imports MelleRen.CodeModules.Shlwapi_Paths
+Imports WELROVO.CodeModules.IniFile
+Imports WELROVO.CodeModules.Shlwapi_Paths
 Imports MelleRen.UI.Wizards
 Imports MelleRen.UI.Wizards.Pages
 Imports System.Windows.Forms
@@ -22,7 +22,7 @@ Module CCAppCode
         Dim S As String = ""
 
         Try
-            CurrentAssembly = New AssemblyInfo
+            CurrentAssembly = New AssemblyInfo(GetType(CCAppCode))
             Application.DoEvents()
             ' Visual styles must be enabled before the first form is created.
             If OS_Is_WinXP_Or_Higher() Then
@@ -32,7 +32,7 @@ Module CCAppCode
             EXE_PATH = AddBackslash(GetFolder(CurrentAssembly.FileName))
             ' The search order is the INI DATAPATH (defaulting to the exe folder), then the
             ' startup path, then the executable's folder.
-            DATA_PATH = GetINIValue("MOGOWIN.INI", "WELROVO Windows", "DATAPATH", EXE_PATH)
+            DATA_PATH = AddBackslash(GetINIValue("MOGOWIN.INI", "WELROVO Windows", "DATAPATH", EXE_PATH))
             If Not DataPath_Is_Valid() Then
                 DATA_PATH = AddBackslash(Application.StartupPath)
                 If Not DataPath_Is_Valid() Then

@@ -83,7 +83,7 @@ Namespace UI.Wizards.Pages
         Public Overrides Function SavePageData(ByRef bFromCancelButton As Boolean) As Boolean
             Dim bOK As Boolean
             Dim sHint As String = ""
-            Dim nAppID As Integer
+            Dim nAppID As Long
             Dim bCancel As Boolean = False
 
             ' Cancel always succeeds without checking or saving anything.
