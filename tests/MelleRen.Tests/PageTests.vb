@@ -22,16 +22,7 @@ Public Class PageTests
                     Assert.NotEqual("Lee Dental", Query("SELECT cca2BusNam FROM CCApp2Table").Rows(0)(0))
                     Assert.Equal("Lee Dental", Plain("SELECT cca2BusNam FROM CCApp2Table WHERE cca2AppID=" & F.DBSearchValue))
 
-                    With Page(Of CCAppStep3)(F)
-                        .TextBox14.Text = "Lee" : .TextBox13.Text = "Ann" : .TextBox11.Text = "Owner" : .TextBox12.Text = "123-45-6789"
-                        .txtAddr.Text = "2 Elm St" : .TextBox4.Text = "Springfield" : .TextBox5.Text = "IL" : .TextBox6.Text = "62702"
-                        .TextBox7.Text = "(217) 555-0101"
-                    End With
-                    Click(F.cmdNext)
-                    With Page(Of CCAppStep4)(F)
-                        .TextBox14.Text = "First Bank" : .TextBox1.Text = "071000013" : .TextBox2.Text = "0012345"
-                    End With
-                    Click(F.cmdNext)
+                    FillOwnerAndBankPages(F)
 
                     With Page(Of CCAppStep5)(F)
                         Assert.False(F.cmdNext.Enabled)

@@ -19,16 +19,7 @@ Public Class PrintTests
             .txtSta.Text = "IL" : .txtZip.Text = "62701" : .txtPho1.Text = "217-555-0100" : .txtFTIN.Text = "12-3456789"
         End With
         Click(F.cmdNext)
-        With Page(Of CCAppStep3)(F)
-            .TextBox14.Text = "Lee" : .TextBox13.Text = "Ann" : .TextBox11.Text = "Owner" : .TextBox12.Text = "123-45-6789"
-            .txtAddr.Text = "2 Elm St" : .TextBox4.Text = "Springfield" : .TextBox5.Text = "IL" : .TextBox6.Text = "62702"
-            .TextBox7.Text = "(217) 555-0101"
-        End With
-        Click(F.cmdNext)
-        With Page(Of CCAppStep4)(F)
-            .TextBox14.Text = "First Bank" : .TextBox1.Text = "071000013" : .TextBox2.Text = "0012345"
-        End With
-        Click(F.cmdNext)
+        FillOwnerAndBankPages(F)
         With Page(Of CCAppStep5)(F)
             .txtAnnVol.Text = "250000" : .txtAvgTic.Text = "120" : .txtProcNam.Text = "CardCo" : .txtMerNum.Text = "998877"
             .txtReason.Text = "Lower fees"

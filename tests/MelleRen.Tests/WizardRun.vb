@@ -107,6 +107,22 @@ Module WizardRun
         Click(F.cmdNext)
     End Sub
 
+    ''' <summary>
+    ''' Fills the owner (Step3) and bank (Step4) pages, Next on each.
+    ''' </summary>
+    Sub FillOwnerAndBankPages(ByVal F As frmCCWizard)
+        With Page(Of CCAppStep3)(F)
+            .TextBox14.Text = "Lee" : .TextBox13.Text = "Ann" : .TextBox11.Text = "Owner" : .TextBox12.Text = "123-45-6789"
+            .txtAddr.Text = "2 Elm St" : .TextBox4.Text = "Springfield" : .TextBox5.Text = "IL" : .TextBox6.Text = "62702"
+            .TextBox7.Text = "(217) 555-0101"
+        End With
+        Click(F.cmdNext)
+        With Page(Of CCAppStep4)(F)
+            .TextBox14.Text = "First Bank" : .TextBox1.Text = "071000013" : .TextBox2.Text = "0012345"
+        End With
+        Click(F.cmdNext)
+    End Sub
+
     Function Page(Of T As BaseWizardPage)(ByVal F As frmCCWizard) As T
         Return F.Pages.Cast(Of BaseWizardPage).OfType(Of T).Single()
     End Function
