@@ -87,6 +87,14 @@ Public Class LoginTests
                     Click(L.lblNewApp)
                     Assert.Equal("There is a previous login setup in the database, would you like to delete all previous login?", Messages.Single())
                     Assert.True(L.txtPassword2.Visible)
+                    ' Next waits for a new login, as on first use.
+                    Assert.False(F.cmdNext.Enabled)
+                    L.txtLoginName.Text = "drb"
+                    L.txtPassword.Text = "crown99"
+                    L.txtPassword2.Text = "crown99"
+                    Assert.False(F.cmdNext.Enabled)
+                    L.txtLoginName.Text = "drbrown"
+                    Assert.True(F.cmdNext.Enabled)
                 End Sub)
         Assert.Equal(0, Query("SELECT * FROM UserSetupTable").Rows.Count)
         Assert.Equal(0, Query("SELECT * FROM CCAppTable").Rows.Count)

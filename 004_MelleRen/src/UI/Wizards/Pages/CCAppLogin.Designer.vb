@@ -192,7 +192,7 @@ Namespace UI.Wizards.Pages
             Me.lblNewApp.TabIndex = 82
             Me.lblNewApp.TabStop = True
             Me.lblNewApp.Text = "Click here to start a new application"
-            Me.lblNewApp.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+            Me.lblNewApp.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
             Me.lblNewApp.Visible = False
             Me.lblNewApp.VisitedLinkColor = System.Drawing.Color.Blue
             '

@@ -49,6 +49,7 @@ Namespace UI.Wizards.Pages
             Me.lblFailure.Visible = False
             Me.lblSecBlurb.Text = sBlurb
             CheckSetFocus()
+            FireRequiredFieldsChanged()
         End Sub
 
         Public Overrides ReadOnly Property CanClickNext() As Boolean
@@ -142,8 +143,7 @@ Namespace UI.Wizards.Pages
                     Me.lblFailure.Visible = True
                     ' A hint is added to the message only when CheckLogin left sHint non-empty.
                     If sHint <> "" Then
-                        Me.lblFailure.Text = "Login Failed!" & vbNewLine & _
-                                             "Please re-enter your login name & password and then click Next." & vbNewLine & _
+                        Me.lblFailure.Text = "Login Failed! Please re-enter your login name & password and then click Next." & vbNewLine & _
                                              "Hint to the password is [" & sHint & "]"
                     End If
                 End If
