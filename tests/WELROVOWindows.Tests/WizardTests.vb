@@ -81,14 +81,19 @@ Public Class WizardTests
         Dim P As New Page With {.KeepOnSave = True}
         Dim W As New BaseWizard
         W.Pages.Add(P)
-        W.Show()
-        Application.DoEvents()
-        Click(W, "cmdCancel")
-        Assert.False(W.IsDisposed)
-        P.KeepOnSave = False
-        Click(W, "cmdCancel")
+        ' Cancel from the dialog's own loop: refused on the first tick, accepted on the second.
+        Dim Clicks As Integer = 0
+        Dim Clicker As New Timer With {.Interval = 100}
+        AddHandler Clicker.Tick, Sub()
+                                     Clicks += 1
+                                     P.KeepOnSave = (Clicks = 1)
+                                     If Clicks > 3 Then W.Close() Else Click(W, "cmdCancel")
+                                 End Sub
+        Clicker.Start()
+        Assert.Equal(DialogResult.Cancel, W.ShowDialog())
+        Clicker.Dispose()
+        Assert.Equal(2, Clicks)
         Assert.Equal({True, True}, P.Saves)
-        Assert.True(W.IsDisposed)
     End Sub
 
 End Class

@@ -14,6 +14,8 @@ Public Class BaseWizard
 
 		'Add any initialization after the InitializeComponent() call
         InfProg.Start()
+        ' Cancel closes the wizard only through cmdCancel_Click, so that a refusing page keeps it open.
+        Me.cmdCancel.DialogResult = DialogResult.None
 	End Sub
 
 

@@ -157,7 +157,7 @@ Partial Class EditCoverage
         Me.lnkGotoPatientInfo.TabIndex = 16
         Me.lnkGotoPatientInfo.TabStop = True
         Me.lnkGotoPatientInfo.Text = "[Open Family Table]"
-        Me.lnkGotoPatientInfo.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.lnkGotoPatientInfo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lnkGotoPatientInfo.VisitedLinkColor = System.Drawing.Color.Blue
         '
         'Label9

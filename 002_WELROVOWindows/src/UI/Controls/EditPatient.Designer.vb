@@ -418,7 +418,7 @@ Namespace UI.Controls
             Me.lblAlerts.TabIndex = 29
             Me.lblAlerts.TabStop = True
             Me.lblAlerts.Text = "Medical Alert"
-            Me.lblAlerts.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+            Me.lblAlerts.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
             '
             'txtAlerts
             '
@@ -446,7 +446,7 @@ Namespace UI.Controls
             Me.lblBirthDate.TabIndex = 27
             Me.lblBirthDate.TabStop = True
             Me.lblBirthDate.Text = "Birthdate"
-            Me.lblBirthDate.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+            Me.lblBirthDate.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
             '
             'txtBirthDate
             '
@@ -504,7 +504,7 @@ Namespace UI.Controls
             Me.lnkGotoPatientInfo.TabIndex = 14
             Me.lnkGotoPatientInfo.TabStop = True
             Me.lnkGotoPatientInfo.Text = "[Open Patient Information Screen]"
-            Me.lnkGotoPatientInfo.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+            Me.lnkGotoPatientInfo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
             Me.lnkGotoPatientInfo.VisitedLinkColor = System.Drawing.Color.Blue
             '
             'lblTitle
@@ -516,7 +516,7 @@ Namespace UI.Controls
             Me.lblTitle.TabIndex = 34
             Me.lblTitle.TabStop = True
             Me.lblTitle.Text = "Title"
-            Me.lblTitle.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+            Me.lblTitle.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
             '
             'txtTitle
             '
