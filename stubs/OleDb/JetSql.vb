@@ -161,9 +161,9 @@ Namespace System.Data.OleDb
 
         ' Jet's Format with the formats the parts use: "Currency", digit patterns such as
         ' "00000", and date/time patterns such as "ddd, mmm d, yyyy" and "h:nn am/pm" (the value
-        ' is then a stored date). Null stays Null.
+        ' is then a stored date). Null gives a zero-length string, as Format always yields text.
         Friend Function JetFormat(v As Object, fmt As String) As Object
-            If TypeOf v Is DBNull Then Return DBNull.Value
+            If TypeOf v Is DBNull Then Return ""
             Dim d = Convert.ToDouble(v, CultureInfo.InvariantCulture)
             If fmt.Equals("Currency", StringComparison.OrdinalIgnoreCase) Then Return d.ToString("C", CultureInfo.CurrentCulture)
             If fmt.IndexOfAny("dmyhnsDMYHNS".ToCharArray()) < 0 Then Return d.ToString(fmt, CultureInfo.CurrentCulture)

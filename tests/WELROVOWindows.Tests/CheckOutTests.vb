@@ -48,6 +48,15 @@ Public Class CheckOutTests
     End Sub
 
     <Fact>
+    Public Sub ShowsNoFeeForAPatientWithNoTreatmentToday()
+        Using P As New Clinic, Host As CheckOut = NewHost(P)
+            Dim Today() As String = Nothing
+            Run(Function() Host.ShowDialog(2, IntPtr.Zero), Sub(frm) Today = Shown(frm, 2))
+            Assert.Equal({"Treatment codes: 0", "Total Fee: "}, Today)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MovesBetweenStepsSavingTheStepLeft()
         Using P As New Clinic, Host As CheckOut = NewHost(P)
             Run(Function() Host.ShowDialog(1, IntPtr.Zero),
