@@ -9,6 +9,10 @@ Public Class InputValidationTests
         Assert.False(CheckEmailAddress("   "))
         Assert.True(CheckSSN("123-45-6789"))
         Assert.False(CheckSSN("12345678"))
+        Assert.False(CheckSSN("1123-45-67890"))
+        Assert.False(CheckEmailAddress("see dr.smith@example.com now"))
+        Assert.True(CheckEmailAddress("", True))
+        Assert.True(CheckSSN("   ", True))
         Assert.Equal("123-45-6789", FormatSSN("123 45 6789"))
         Assert.Equal("12345678", FormatSSN("12345678"))
         Assert.True(CheckDate(Date.Today))
@@ -44,8 +48,23 @@ Public Class RegistryTests
         SetKeyValue(Key, "Count", "abc")
         Assert.Equal(9, GetKeyValue(Key, "Count", 9))
         Assert.Equal(9, CInt(Registry.CurrentUser.OpenSubKey(SW_ROOT & Key).GetValue("Count")))
+        Assert.Equal(3, GetKeyValue(Key, "Missing", 3))
+        Assert.Equal(3, CInt(Registry.CurrentUser.OpenSubKey(SW_ROOT & Key).GetValue("Missing")))
         Assert.Equal("x", GetKeyValueFromRoot("Software\" & Key, "Root", "x"))
-        Assert.Equal("x", CStr(Registry.CurrentUser.OpenSubKey(SW_ROOT & "Software\" & Key).GetValue("Root")))
+        Assert.Equal("x", CStr(Registry.CurrentUser.OpenSubKey("Software\" & Key).GetValue("Root")))
+    End Sub
+
+    <Fact>
+    Public Sub ReadsTheDefaultWhereTheMachineKeyCannotBeCreated()
+        ' A file where Mono's machine hive keeps the key's folder: the key can't be created, as
+        ' for a user without write access to HKEY_LOCAL_MACHINE.
+        Dim Key As String = "Tests" & Guid.NewGuid().ToString("N")
+        Dim Blocker As String = "/etc/mono/registry/LocalMachine/software/welrovo, inc./" & Key.ToLower()
+        Directory.CreateDirectory(Path.GetDirectoryName(Blocker))
+        File.WriteAllText(Blocker, "")
+        Assert.Equal("x", GetKeyValue(Registry_Code.RegHive.LocalMachine, "", Key, "Name", "x"))
+        Assert.Equal(4, GetKeyValue(Registry_Code.RegHive.LocalMachine, "", Key, "Count", 4))
+        File.Delete(Blocker)
     End Sub
 
     <Fact>

@@ -8,7 +8,7 @@ Public Module InputValidation
     ' regular expressions used for text input validation
     ' regexr.com is a great debugger when you are creating new regexpressions
     ' some of these are stolen from ASP.Net's validator
-    Public Const SSN_MATCH As String = "\d{3}-\d{2}-\d{4}"
+    Public Const SSN_MATCH As String = "^\d{3}-\d{2}-\d{4}$"
     Public Const US_PHONE_MATCH As String = "^\D?(\d{3})\D?\D?(\d{3})\D?(\d{4})$"
     ''' <summary>
     ''' Accepts 12345, 12345-6789, 123456789, or six alternating letters and digits with no space,
@@ -17,7 +17,7 @@ Public Module InputValidation
     Public Const US_ZIP_MATCH As String = "^(\d{5}-\d{4}|\d{5}|\d{9})$|^([a-zA-Z]\d[a-zA-Z]\d[a-zA-Z]\d)$"
     ' I'm using this email regexp but framework's Validator control uses:
     ' "\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*"
-    Public Const EMAIL_MATCH As String = "\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*"
+    Public Const EMAIL_MATCH As String = "^\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*$"
     ' FULL_URL_MATCH is if there is some http stuff required...
     Public Const FULL_URL_MATCH As String = "^(http|https|ftp)\://[a-zA-Z0-9\-\.]+\.[a-zA-Z]{2,3}(:[a-zA-Z0-9]*)?/?([a-zA-Z0-9\-\._\?\,\'/\\\+&%\$#\=~])*$"
     ' URL_MATCH needs custom validator checking pre-pend of http:// if not given by user...
@@ -33,12 +33,10 @@ Public Module InputValidation
         ' followed by word characters, a literal dot
         ' and more word characters.
         Dim bIsValid As Boolean = False
-        ' Nothing or "" never passes. With bAllowBlank, only whitespace-only text gets past this
-        ' step.
+        ' With bAllowBlank, blank text (Nothing, "" or whitespace) passes as valid.
         If StringIsValid(EmailAddress, bAllowBlank) Then
-            ' EMAIL_MATCH has no anchors, so any text that merely contains an address-shaped part
-            ' matches.
-            bIsValid = Regex.IsMatch(EmailAddress, EMAIL_MATCH)
+            ' EMAIL_MATCH is anchored, so the whole text must be the address.
+            bIsValid = Trim(EmailAddress) = "" OrElse Regex.IsMatch(EmailAddress, EMAIL_MATCH)
         End If
         Return bIsValid
     End Function
@@ -49,8 +47,8 @@ Public Module InputValidation
     Public Function CheckSSN(ByVal SSN As String, ByVal bAllowBlank As Boolean) As Boolean
         Dim bIsValid As Boolean = False
         If StringIsValid(SSN, bAllowBlank) Then
-            ' SSN_MATCH has no anchors, so "ID 123-45-6789 x" also matches.
-            bIsValid = Regex.IsMatch(SSN, SSN_MATCH)
+            ' SSN_MATCH is anchored, so "ID 123-45-6789 x" does not match.
+            bIsValid = Trim(SSN) = "" OrElse Regex.IsMatch(SSN, SSN_MATCH)
         End If
         Return bIsValid
     End Function
@@ -138,7 +136,7 @@ Public Module InputValidation
         Return True
     End Function
     Private Function StringIsValid(ByVal S As String, ByVal bAllowBlank As Boolean) As Boolean
-        Dim isValid As Boolean = StringIsValid(S)
+        Dim isValid As Boolean = bAllowBlank OrElse StringIsValid(S)
         If isValid AndAlso Not bAllowBlank AndAlso S.Trim = "" Then
             isValid = False
         End If

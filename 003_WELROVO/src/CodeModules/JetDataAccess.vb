@@ -33,7 +33,7 @@ Public Module JetDataAccess
         Application.DoEvents()
 
         If CreateIndex Then
-            SQL = "CREATE INDEX [IX_" & FieldName & "] ON [" & TableName & "] (" & FieldName & ")"
+            SQL = "CREATE INDEX [IX_" & FieldName & "] ON [" & TableName & "] ([" & FieldName & "])"
             bResult = Issue_NonQuery_Command(CN, SQL)
             Application.DoEvents()
         End If

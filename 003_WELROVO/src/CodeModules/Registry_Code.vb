@@ -62,6 +62,7 @@ Public Module Registry_Code
         ' SetValue picks the value kind from the runtime type. An Integer is stored as REG_DWORD
         ' and a String as REG_SZ.
         rk.SetValue(sValueName, ValueSetting)
+        rk.Close()
         rk = Nothing
     End Sub
     Public Sub SetKeyValue(ByVal Hive As RegHive, ByVal sRoot As String, ByVal sKeyName As String, ByVal sValueName As String, ByVal ValueSetting As Integer)
@@ -83,7 +84,7 @@ Public Module Registry_Code
 
     Public Function GetKeyValueFromRoot(ByVal KeyName As String, ByVal ValueName As String, ByVal DefaultValue As String) As String
         ' Get a Registry Value from a key directly below HKEY_CURRENT_USER
-        ' (values that are saved go below the SW_ROOT key):
+        ' (a default that is saved goes to that same key):
         '
         'Parameters:
         'KeyName         Holds Name of the  sub key node name as string
@@ -111,22 +112,23 @@ Public Module Registry_Code
             If GetKeyValueFromRoot Is Nothing Then
                 ' add the value...
                 GetKeyValueFromRoot = DefaultValue
-                SetKeyValue(KeyName, ValueName, GetKeyValueFromRoot)
+                SetKeyValue(RegHive.CurrentUser, KeyName, "", ValueName, GetKeyValueFromRoot)
             End If
             ' A whitespace-only value is replaced, unless it equals the default. This keeps a
             ' blank default from being rewritten on every call.
             If GetKeyValueFromRoot.Trim = "" And GetKeyValueFromRoot <> DefaultValue Then
                 ' replace bad registry value with sent-in default
                 GetKeyValueFromRoot = DefaultValue
-                SetKeyValue(KeyName, ValueName, GetKeyValueFromRoot)
+                SetKeyValue(RegHive.CurrentUser, KeyName, "", ValueName, GetKeyValueFromRoot)
             End If
 
         Catch
             ' some error, set key to default
             GetKeyValueFromRoot = DefaultValue
-            SetKeyValue(KeyName, ValueName, GetKeyValueFromRoot)
+            SetKeyValue(RegHive.CurrentUser, KeyName, "", ValueName, GetKeyValueFromRoot)
         End Try
         ' Clean up
+        rk.Close()
         rk = Nothing
 
     End Function
@@ -161,20 +163,19 @@ Public Module Registry_Code
                 ' try to open the RO key
                 rk = BaseKey.OpenSubKey(sRoot & sKeyName, False)
         End Select
-        If rk Is Nothing Then
-            Select Case Hive
-                Case RegHive.CurrentUser
-                    rk = BaseKey.CreateSubKey(sRoot & sKeyName)
-                Case RegHive.LocalMachine
-                    rk = BaseKey.CreateSubKey(sRoot & sKeyName)
-            End Select
-        End If
-
         GetKeyValue = ""
 
         ' A stored value that cannot become a String, such as binary data, lands in Catch and is
-        ' overwritten with the default.
+        ' overwritten with the default. So does a key that cannot be created (no write access).
         Try
+            If rk Is Nothing Then
+                Select Case Hive
+                    Case RegHive.CurrentUser
+                        rk = BaseKey.CreateSubKey(sRoot & sKeyName)
+                    Case RegHive.LocalMachine
+                        rk = BaseKey.CreateSubKey(sRoot & sKeyName)
+                End Select
+            End If
             ' try to read the value
             GetKeyValue = CType(rk.GetValue(ValueName), String)
             If GetKeyValue Is Nothing Then
@@ -191,18 +192,22 @@ Public Module Registry_Code
         Catch
             ' some error, set key to default
             GetKeyValue = DefaultValue
-            SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Try
+                SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Catch
+                ' no write access: the default is returned unsaved
+            End Try
         End Try
 
         ' Clean up
 
+        If rk IsNot Nothing Then rk.Close()
         rk = Nothing
     End Function
 
     ''' <summary>
-    ''' A missing value converts to 0, not to DefaultValue, and nothing is written. Only a value
-    ''' that fails the Integer conversion is replaced, such as the text "abc". Numeric text such as
-    ''' "12" reads as 12.
+    ''' A missing value gives DefaultValue, which is then stored. A value that fails the Integer
+    ''' conversion is replaced, such as the text "abc". Numeric text such as "12" reads as 12.
     ''' </summary>
     Public Function GetKeyValue(ByVal Hive As RegHive, ByVal sRoot As String, ByVal sKeyName As String, ByVal ValueName As String, ByVal DefaultValue As Integer) As Integer
         ' Get a Registry Value from the WELROVO root:
@@ -230,30 +235,39 @@ Public Module Registry_Code
                 ' try to open the RO key
                 rk = BaseKey.OpenSubKey(sRoot & sKeyName, False)
         End Select
-        If rk Is Nothing Then
-            Select Case Hive
-                Case RegHive.CurrentUser
-                    rk = BaseKey.CreateSubKey(sRoot & sKeyName)
-                Case RegHive.LocalMachine
-                    rk = BaseKey.CreateSubKey(sRoot & sKeyName)
-            End Select
-        End If
-
-        ' This is only kept if the read below throws.
+        ' This is kept if the value is missing or the read below throws.
         GetKeyValue = DefaultValue
 
         Try
+            If rk Is Nothing Then
+                Select Case Hive
+                    Case RegHive.CurrentUser
+                        rk = BaseKey.CreateSubKey(sRoot & sKeyName)
+                    Case RegHive.LocalMachine
+                        rk = BaseKey.CreateSubKey(sRoot & sKeyName)
+                End Select
+            End If
             ' try to read the value
-            GetKeyValue = CType(rk.GetValue(ValueName), Integer)
+            If rk.GetValue(ValueName) Is Nothing Then
+                ' add the value...
+                SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Else
+                GetKeyValue = CType(rk.GetValue(ValueName), Integer)
+            End If
 
         Catch
             ' some error, set key to default
             GetKeyValue = DefaultValue
-            SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Try
+                SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Catch
+                ' no write access: the default is returned unsaved
+            End Try
         End Try
 
         ' Clean up
 
+        If rk IsNot Nothing Then rk.Close()
         rk = Nothing
     End Function
     ''' <summary>
@@ -277,6 +291,7 @@ Public Module Registry_Code
             rk = Registry.CurrentUser.CreateSubKey(SW_ROOT & sKeyName)
         End If
 
+        rk.Close()
         rk = Nothing
     End Sub
 
