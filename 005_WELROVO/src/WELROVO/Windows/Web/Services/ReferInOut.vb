@@ -24,7 +24,7 @@ Namespace WELROVO.Windows.Web.Services
         '''<remarks/>
         Public Sub New()
             MyBase.New
-            Me.Url = "http://www.welrovo.net/ws/WELROVOServices/ReferInOut.asmx"
+            Me.Url = "https://www.welrovo.net/ws/WELROVOServices/ReferInOut.asmx"
         End Sub
         
         '''<remarks/>

@@ -20,7 +20,7 @@ Namespace WELROVO.Windows.Web.Services
         '''<remarks/>
         Public Sub New()
             MyBase.New
-            Me.Url = "http://www.welrovo.net/WS/WELROVOServices/updates.asmx"
+            Me.Url = "https://www.welrovo.net/WS/WELROVOServices/updates.asmx"
         End Sub
         
         '''<remarks/>
