@@ -33,6 +33,7 @@ Public Class PracticeInfoTests
         Sql("INSERT INTO FlagTable (OffLocID, FlaCat, FlaNam, FlaFla, FlaMem) VALUES (-1, 'PRACTICE_INFO', 'FAX_NUMBER', 0, '555-0101')")
         Sql("INSERT INTO FlagTable (OffLocID, FlaCat, FlaNam, FlaFla, FlaMem) VALUES (-1, 'PRACTICE_INFO', 'EMAIL_ADDRESS', 0, 'ann@example.com')")
         Assert.Null(PracticeInfo.GetPracticeInfo(Path.Combine(Folder, "none")))
+        Assert.Null(PracticeInfo.GetPracticeInfo(Path.Combine(Folder, "none"), OverrideReadOnly:=True))
 
         Dim P As PracticeInfo = PracticeInfo.GetPracticeInfo(Folder)
         ' With no city, state or zip stored, they come from Address2.
@@ -139,6 +140,18 @@ Public Class PracticeInfoTests
         Assert.False(L.IsValid)
         Assert.False(P.ReadOnly)
         Assert.Equal(0, P.WELROVOClientID)
+    End Sub
+
+    <Fact>
+    Public Sub LicTableWithoutRowsLoadsUnlicensed()
+        Sql("DELETE FROM LicTable")
+        Dim P As PracticeInfo = PracticeInfo.GetPracticeInfo(Folder)
+        Assert.Null(P.License)
+        Assert.False(P.ReadOnly)
+        Assert.Equal(0, P.WELROVOClientID)
+        Assert.Same(P, PracticeInfo.GetPracticeInfo(Folder, OverrideReadOnly:=True))
+        P.Fax = "555-0401"
+        Assert.Equal("555-0401", P.GetDatabaseLicense(Location.FlagTable, "PRACTICE_INFO/FAX_NUMBER", ""))
     End Sub
 
     ''' <summary>

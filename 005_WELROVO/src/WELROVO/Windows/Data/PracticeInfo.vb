@@ -248,15 +248,16 @@ Namespace WELROVO.Windows.Data
             If SavPracticeInfo Is Nothing Then
                 SavPracticeInfo = New PracticeInfo(DataLocation)
                 ' A valid license number makes all contact setters silently ignore new values. The
-                ' flag is computed only when the singleton is first built.
-                SavPracticeInfo._ReadOnly = SavPracticeInfo.License.IsValid
+                ' flag is computed only when the singleton is first built. Without a licence record
+                ' (no LicTable row, or a failed load) it stays writable.
+                SavPracticeInfo._ReadOnly = SavPracticeInfo.License IsNot Nothing AndAlso SavPracticeInfo.License.IsValid
             End If
             bCreatingObject = False
             Return SavPracticeInfo
         End Function
 
         Public Shared Function GetPracticeInfo(ByVal DataLocation As String, ByVal OverrideReadOnly As Boolean) As PracticeInfo
-            GetPracticeInfo(DataLocation)
+            If GetPracticeInfo(DataLocation) Is Nothing Then Return Nothing
             ' This clears the flag on the shared instance, so it stays writable for every later
             ' caller. The flag is only computed again after ClearPracticeInfo.
             If OverrideReadOnly Then SavPracticeInfo._ReadOnly = False
@@ -554,26 +555,30 @@ Namespace WELROVO.Windows.Data
             End If
 
             'Get the value from the database
-            CN.Open()
-            Dim CM As New OleDbCommand(SQL, CN)
-            Dim DR As OleDbDataReader = CM.ExecuteReader(CommandBehavior.CloseConnection Or CommandBehavior.SingleRow)
-            Dim bFoundValue As Boolean = False
-            Dim theValue As Integer = 0
-            ' A missing row yields DefaultValue. Nothing is written in that case.
-            If DR.Read Then    'Return whatever we find on the first record
-                theValue = CInt(DR.Item("FlaFla"))
-                bFoundValue = (CInt(DR.Item("OffLocID")) = -1)
-                ' The first row by ascending OffLocID wins. OffLocID -1 marks the practice-wide
-                ' record this class writes. When the first row has any other OffLocID, its value
-                ' is rewritten as a -1 row, which also deletes every other row with this category
-                ' and name.
-                If Not bFoundValue Then SetFlagTableLicenseOption(LicenseCategory, LicenseName, theValue)
-            Else
-                theValue = DefaultValue
-            End If
-            CN.Close()
+            Try
+                CN.Open()
+                Dim CM As New OleDbCommand(SQL, CN)
+                Dim DR As OleDbDataReader = CM.ExecuteReader(CommandBehavior.CloseConnection Or CommandBehavior.SingleRow)
+                Dim bFoundValue As Boolean = False
+                Dim theValue As Integer = 0
+                ' A missing row yields DefaultValue. Nothing is written in that case.
+                If DR.Read Then    'Return whatever we find on the first record
+                    theValue = CInt(DR.Item("FlaFla"))
+                    bFoundValue = (CInt(DR.Item("OffLocID")) = -1)
+                    ' The first row by ascending OffLocID wins. OffLocID -1 marks the practice-wide
+                    ' record this class writes. When the first row has any other OffLocID, its value
+                    ' is rewritten as a -1 row, which also deletes every other row with this category
+                    ' and name.
+                    If Not bFoundValue Then SetFlagTableLicenseOption(LicenseCategory, LicenseName, theValue)
+                Else
+                    theValue = DefaultValue
+                End If
+                CN.Close()
 
-            Return theValue
+                Return theValue
+            Finally
+                CN.Close()
+            End Try
 
         End Function
 
@@ -595,23 +600,27 @@ Namespace WELROVO.Windows.Data
             End If
 
             'Get the value from the database
-            Dim bFoundValue As Boolean = False
-            Dim theValue As String = ""
-            CN.Open()
-            Dim CM As New OleDbCommand(SQL, CN)
-            Dim DR As OleDbDataReader = CM.ExecuteReader(CommandBehavior.CloseConnection Or CommandBehavior.SingleRow)
-            If DR.Read Then   'Return whatever we find on the first record
-                theValue = "" & DR.Item("FlaMem")
-                bFoundValue = (CInt(DR.Item("OffLocID")) = -1)
-                ' Same promotion as the Integer overload, but the value comes from FlaMem. A
-                ' missing FlaMem reads as "".
-                If Not bFoundValue Then SetFlagTableLicenseOption(LicenseCategory, LicenseName, theValue)
-            Else
-                theValue = DefaultValue
-            End If
-            CN.Close()
+            Try
+                Dim bFoundValue As Boolean = False
+                Dim theValue As String = ""
+                CN.Open()
+                Dim CM As New OleDbCommand(SQL, CN)
+                Dim DR As OleDbDataReader = CM.ExecuteReader(CommandBehavior.CloseConnection Or CommandBehavior.SingleRow)
+                If DR.Read Then   'Return whatever we find on the first record
+                    theValue = "" & DR.Item("FlaMem")
+                    bFoundValue = (CInt(DR.Item("OffLocID")) = -1)
+                    ' Same promotion as the Integer overload, but the value comes from FlaMem. A
+                    ' missing FlaMem reads as "".
+                    If Not bFoundValue Then SetFlagTableLicenseOption(LicenseCategory, LicenseName, theValue)
+                Else
+                    theValue = DefaultValue
+                End If
+                CN.Close()
 
-            Return theValue
+                Return theValue
+            Finally
+                CN.Close()
+            End Try
 
         End Function
 
@@ -622,20 +631,24 @@ Namespace WELROVO.Windows.Data
 
             'Get the value from the database
             SQL = "SELECT * FROM LicTable;"
-            CN.Open()
-            Dim CM As New OleDbCommand(SQL, CN)
-            Dim theValue As Integer = 0
-            Dim DR As OleDbDataReader = CM.ExecuteReader(CommandBehavior.CloseConnection Or CommandBehavior.SingleRow)
-            If DR.Read Then   'Return whatever we find
-                ' LicenseName must be a LicTable column. A missing LicTable row yields
-                ' DefaultValue.
-                theValue = CInt(DR.Item(LicenseName))
-            Else
-                theValue = DefaultValue
-            End If
-            CN.Close()
+            Try
+                CN.Open()
+                Dim CM As New OleDbCommand(SQL, CN)
+                Dim theValue As Integer = 0
+                Dim DR As OleDbDataReader = CM.ExecuteReader(CommandBehavior.CloseConnection Or CommandBehavior.SingleRow)
+                If DR.Read Then   'Return whatever we find
+                    ' LicenseName must be a LicTable column. A missing LicTable row yields
+                    ' DefaultValue.
+                    theValue = CInt(DR.Item(LicenseName))
+                Else
+                    theValue = DefaultValue
+                End If
+                CN.Close()
 
-            Return theValue
+                Return theValue
+            Finally
+                CN.Close()
+            End Try
 
         End Function
 
@@ -646,18 +659,22 @@ Namespace WELROVO.Windows.Data
 
             'Get the value from the database
             SQL = "SELECT * FROM LicTable;"
-            CN.Open()
-            Dim CM As New OleDbCommand(SQL, CN)
-            Dim theValue As String = ""
-            Dim DR As OleDbDataReader = CM.ExecuteReader(CommandBehavior.CloseConnection Or CommandBehavior.SingleRow)
-            If DR.Read Then   'Return whatever we find
-                theValue = "" & DR.Item(LicenseName)
-            Else
-                theValue = DefaultValue
-            End If
-            CN.Close()
+            Try
+                CN.Open()
+                Dim CM As New OleDbCommand(SQL, CN)
+                Dim theValue As String = ""
+                Dim DR As OleDbDataReader = CM.ExecuteReader(CommandBehavior.CloseConnection Or CommandBehavior.SingleRow)
+                If DR.Read Then   'Return whatever we find
+                    theValue = "" & DR.Item(LicenseName)
+                Else
+                    theValue = DefaultValue
+                End If
+                CN.Close()
 
-            Return theValue
+                Return theValue
+            Finally
+                CN.Close()
+            End Try
 
         End Function
 
@@ -827,7 +844,7 @@ Namespace WELROVO.Windows.Data
         Private Function LicenseToClientID() As Integer
             'License numbers are hex numbers; the last digits are unique per customer
             'The client ID is the value of the last 6 hex digits
-            If Not License.IsValid Then Return 0
+            If License Is Nothing OrElse Not License.IsValid Then Return 0
             Dim s As String = License.Number
             ' Takes the last 6 hex digits. Example: "...12ABCD" gives &H12ABCD = 1223629, at most
             ' 16777215. Non-hex characters make CInt throw.
