@@ -44,6 +44,27 @@ Public Class DBFormTests
         Assert.Equal(ConnectionState.Closed, Cn.State)
     End Sub
 
+    <Fact>
+    Public Sub SelectsKeyAndSearchColumnsWhoseNamesALongerBoundColumnHolds()
+        Dim Cn As New OleDbConnection(Connect_Jet40(Practice.NewDataFolder() & "\MOGOWIN.MDB"))
+        Exec(Cn, "CREATE TABLE RecallTable (ID INTEGER PRIMARY KEY AUTOINCREMENT, PatID LONG, RefPatID LONG, Note TEXT (50))")
+        Dim Utils As New DataBoundControlUtilities
+        Dim F As New BaseForm With {.DBConnection = Cn, .DBSource = "RecallTable", .DBKeyColumn = "ID", .DBSearchColumn = "PatID", .DBSearchValue = 7}
+        Dim Note As New DataBoundTextBox With {.DBCColumn = "Note", .Text = "Six months"}
+        F.Controls.Add(New DataBoundLabel With {.DBCColumn = "RefPatID", .Text = "3"}) : F.Controls.Add(Note)
+
+        ' "RefPatID" holds both "PatID" and "ID": the search value is still written and the key read back.
+        Assert.True(Utils.SaveDBForm(F))
+        Note.Text = ""
+        Assert.True(Utils.LoadDBForm(F))
+        Assert.Equal("Six months", Note.Text)
+        Assert.Equal(CInt(Exec(Cn, "SELECT ID FROM RecallTable WHERE PatID=7")), F.DBKeyValue)
+        Note.Text = "One year"
+        Assert.True(Utils.SaveDBForm(F))
+        Assert.Equal(1, CInt(Exec(Cn, "SELECT COUNT(*) FROM RecallTable")))
+        Assert.Equal("One year", Exec(Cn, "SELECT Note FROM RecallTable WHERE PatID=7"))
+    End Sub
+
 End Class
 
 Public Class DataBoundControlTests
@@ -75,8 +96,12 @@ Public Class DataBoundControlTests
         Dim Folder As String = Practice.NewDataFolder()
         Dim P As New PatientPanel(CRUD_OPS.Read Or CRUD_OPS.Update) With {.DataLocation = Folder}
         Dim Utils As New DataBoundControlUtilities
+        ' Create runs for a panel that supports it, not for one that only updates.
         P.CreateSql = "INSERT INTO PATABLE (pLASNAM, pSSN) VALUES ('Smith', '123-45-6789')"
-        Assert.True(Utils.DataBoundControl_Create(P))
+        Assert.False(Utils.DataBoundControl_Create(P))
+        Dim Creator As New PatientPanel(CRUD_OPS.Create) With {.DataLocation = Folder, .CreateSql = P.CreateSql}
+        Assert.True(Utils.DataBoundControl_Create(Creator))
+        Assert.Equal(1, CInt(Exec(P.Connection, "SELECT COUNT(*) FROM PATABLE")))
         P.RecordID = CInt(Exec(P.Connection, "SELECT MAX(pID) FROM PATABLE"))
 
         Assert.True(Utils.DataBoundControl_Read(P))

@@ -21,13 +21,13 @@ Namespace Data
                 Dim DBConn As OleDbConnection = .DBConnection
                 If DBConn Is Nothing Then Return False
                 If DBConn.ConnectionString = "" Then Return False
+                If .DBSource = "" Then Return False
                 ' Connected is True when the connection was closed on entry. Only then does this
                 ' method open it here and close it at the end, so a connection the caller already
                 ' opened stays open.
                 Dim Connected As Boolean = (DBConn.State = ConnectionState.Closed)
                 If Connected Then DBConn.Open()
 
-                If .DBSource = "" Then Return False
                 Dim SQL As String
                 Dim SQLSource As String = "FROM " & .DBSource & " "
                 Dim SQLFields As String
@@ -53,12 +53,12 @@ Namespace Data
                     SQLFields = "*"
                 Else
                     ' The search and key columns are appended so the reader or row always carries
-                    ' them. The check is a substring match, so "ID" already counts as present when
+                    ' them. The check matches whole names, so "ID" is still appended when only
                     ' "CUSTOMERID" is listed.
-                    If .DBSearchColumn <> "" AndAlso SQLFields.ToUpper.IndexOf(.DBSearchColumn.ToUpper) < 0 Then
+                    If .DBSearchColumn <> "" AndAlso ("," & SQLFields.ToUpper & ",").IndexOf("," & .DBSearchColumn.ToUpper & ",") < 0 Then
                         SQLFields = SQLFields & "," & .DBSearchColumn
                     End If
-                    If .DBKeyColumn <> "" AndAlso SQLFields.ToUpper.IndexOf(.DBKeyColumn.ToUpper) < 0 Then
+                    If .DBKeyColumn <> "" AndAlso ("," & SQLFields.ToUpper & ",").IndexOf("," & .DBKeyColumn.ToUpper & ",") < 0 Then
                         SQLFields = SQLFields & "," & .DBKeyColumn
                     End If
                 End If
@@ -254,6 +254,7 @@ Namespace Data
                 Return False
             Finally
                 If DBReader IsNot Nothing Then DBReader.Close()
+                If DBReader Is Nothing AndAlso Connected Then DBConn.Close()
             End Try
             Return False
 		End Function
@@ -285,7 +286,7 @@ Namespace Data
 		End Function
 
 		Public Function DataBoundControl_Create(ByRef dbcUserControl As DataBoundControl) As Boolean
-            If (dbcUserControl.SupportedOps And CRUD_OPS.UPDATE) = 0 Then Return False
+            If (dbcUserControl.SupportedOps And CRUD_OPS.CREATE) = 0 Then Return False
             Dim SQL As String = dbcUserControl.GetCommandText(CRUD_OPS.CREATE)
             If SQL = "" Then Return False
             Dim DBConn As OleDbConnection = dbcUserControl.Connection
@@ -321,10 +322,11 @@ Namespace Data
 			Dim DBAdapter As New OleDbDataAdapter(DBCmd)
 			Dim DBSet As New DataSet
             Try
-                ' Fill errors are swallowed, so the caller may get an empty or partly filled
-                ' DataSet rather than Nothing.
+                ' A fill error gives Nothing, as the other failures do, rather than an empty or
+                ' partly filled DataSet.
                 DBAdapter.Fill(DBSet)
             Catch ex As Exception
+                DBSet = Nothing
             End Try
             If Connected Then DBConn.Close()
             Return DBSet
