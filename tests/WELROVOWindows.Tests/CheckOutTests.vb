@@ -75,6 +75,19 @@ Public Class CheckOutTests
                     Assert.Equal("EditCoverage", Page(frm).Name)
                     Assert.Equal("Janet", P.Value("SELECT pFIRNAM FROM PATABLE WHERE pID = 1"))
 
+                    ' Two background saves of the page, for patient 1 and then patient 2, each
+                    ' write their own row.
+                    ClickFrame(frm, 0)
+                    Find(Of TextBox)(Page(frm), "txtFirstName").Text = "Joan"
+                    Dim Editor As Object = Page(frm)
+                    Editor.UpdateDataAsync(1, P.Folder)
+                    Editor.UpdateDataAsync(2, P.Folder)
+                    Dim Until As Date = Date.Now.AddSeconds(10)
+                    Do While Date.Now < Until AndAlso CInt(P.Value("SELECT Count(*) FROM PATABLE WHERE pFIRNAM = 'Joan'")) < 2
+                        Application.DoEvents()
+                    Loop
+                    Assert.Equal({"Joan", "Joan"}, {1, 2}.Select(Function(ID) CStr(P.Value("SELECT pFIRNAM FROM PATABLE WHERE pID = ?", ID))))
+
                     ' A save that finds no row fails, and the step stays.
                     ClickFrame(frm, 0)
                     Find(Of TextBox)(Page(frm), "txtFirstName").Text = "Jo"
@@ -119,6 +132,46 @@ Public Class CheckOutTests
             Assert.Equal(New Date(1975, 5, 6), P.Value("SELECT pBIRDAT FROM PATABLE WHERE pID = 1"))
             Assert.Equal(Date.Today, P.Value("SELECT pMEDALEUPD FROM PATABLE WHERE pID = 1"))
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The date Jet reads from the #date# literal that follows Column in a command: month first.
+    ''' </summary>
+    Private Shared Function JetDate(ByVal SQL As String, ByVal Column As String) As Date
+        Dim At As Integer = SQL.IndexOf("#", SQL.IndexOf(Column)) + 1
+        Return Date.ParseExact(SQL.Substring(At, SQL.IndexOf("#", At) - At), "M/d/yyyy", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    <Fact>
+    Public Sub KeepsDatesUnderADayFirstRegionalFormat()
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Using P As New Clinic, Host As CheckOut = NewHost(P)
+                Dim Today() As String = Nothing, Read As String = "", Update As String = ""
+                Run(Function() Host.ShowDialog(1, IntPtr.Zero),
+                    Sub(frm)
+                        Today = Shown(frm, 2)
+                        Read = CType(Frames(frm)(2).Controls(0), DataBoundControl).GetCommandText(CRUD_OPS.READ)
+                        ClickFrame(frm, 0)
+                        WhenShown("fSelectDate", Sub(d)
+                                                     d.Controls.OfType(Of DateTimePicker)().First().Value = New Date(1975, 5, 6)
+                                                     d.DialogResult = DialogResult.OK
+                                                 End Sub)
+                        FollowLink(frm, "lblBirthDate")
+                        FollowLink(frm, "lblAlerts")
+                        Update = CType(Page(frm), DataBoundControl).GetCommandText(CRUD_OPS.UPDATE)
+                        Click(frm, "cmdNext")
+                    End Sub)
+                Assert.Equal({"Treatment codes: 1", "Total Fee: " & Money(80)}, Today)
+                Assert.Equal(Date.Today, JetDate(Read, "traEndDat"))
+                Assert.Equal(Date.Today, JetDate(Update, "pMEDALEUPD"))
+                Assert.Equal(New Date(1975, 5, 6), P.Value("SELECT pBIRDAT FROM PATABLE WHERE pID = 1"))
+                Assert.Equal(Date.Today, P.Value("SELECT pMEDALEUPD FROM PATABLE WHERE pID = 1"))
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
     End Sub
 
     <Fact>
@@ -167,6 +220,17 @@ Public Class CheckOutTests
                     ClickFrame(frm, 1)
                     Find(Of TextBox)(Page(frm), "txtPriRemBen").Text = "650"
                     Click(frm, "cmdNext")
+                End Sub)
+            Assert.Equal(650D, P.Value("SELECT pPRIBAL FROM PATABLE WHERE pID = 2"))
+
+            ' A coverage save that finds no coverage row fails, and the step stays.
+            Run(Function() Host.ShowDialog(2, IntPtr.Zero),
+                Sub(frm)
+                    ClickFrame(frm, 1)
+                    Find(Of TextBox)(Page(frm), "txtPriRemBen").Text = "600"
+                    P.Exec("DELETE FROM PriCovLinks WHERE PatientID = 2")
+                    Click(frm, "cmdNext")
+                    Assert.Equal("EditCoverage", Page(frm).Name)
                 End Sub)
             Assert.Equal(650D, P.Value("SELECT pPRIBAL FROM PATABLE WHERE pID = 2"))
         End Using
@@ -288,6 +352,25 @@ Public Class CheckOutTests
                 End Sub))
             Assert.Equal({"receipt", "claim " & P.TodaysTxID & "/0/False", "aging", "recalc False", "family", "appointment", "patient"}, Told)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ShowsTheModelessWindowAgainForAnotherPatient()
+        Using P As New Clinic, Native As New CheckInOut(P.Folder)
+            Native.PatientID = 1
+            Native.ShowCheckOut()
+            Application.DoEvents()
+            Native.PatientID = 2
+            Native.ShowCheckOut()
+            Application.DoEvents()
+            Dim frm As Form = OpenForm("fCheckOut")
+            Assert.Equal(6, Frames(frm).Length)
+            Assert.Equal(6, Find(Of Panel)(frm, "pnlContent").Controls.Count)
+            Assert.Equal("John Doe", Shown(frm, 0)(0))
+            Assert.Equal("EnterTodaysTX", Page(frm).Name)
+            Native.Close()
+        End Using
+        Assert.Empty(Application.OpenForms.Cast(Of Form).Where(Function(f) f.Name = "fCheckOut"))
     End Sub
 
     <Fact>

@@ -61,7 +61,7 @@ Namespace Interop
         ''' disposed and released in either case.
         ''' </summary>
         Protected Sub Cleanup(ByVal Disposed As Boolean)
-            objCheckOut.Dispose()
+            If objCheckOut IsNot Nothing Then objCheckOut.Dispose()
             objCheckOut = Nothing
             If Disposed Then
                 GC.SuppressFinalize(Me)

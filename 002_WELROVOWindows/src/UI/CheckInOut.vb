@@ -106,10 +106,10 @@ Namespace UI
 			With frmCheckOut
 				.PatientID = Me.PatientID
 				.DataLocation = Me.DataLocation
-				' OleDbConnection.Open throws if the connection is already open, so each show
-				' depends on the previous cleanup having closed it.
-				If AP_CN IsNot Nothing Then AP_CN.Open()
-				If MW_CN IsNot Nothing Then MW_CN.Open()
+				' OleDbConnection.Open throws if the connection is already open, as it is while a
+				' modeless window from an earlier show is still up, so only a closed one is opened.
+				If AP_CN IsNot Nothing AndAlso AP_CN.State = ConnectionState.Closed Then AP_CN.Open()
+				If MW_CN IsNot Nothing AndAlso MW_CN.State = ConnectionState.Closed Then MW_CN.Open()
 
 				' Status Check & Patient Info
 				.AddStep(New Controls.ViewPatient(MW_CN), New Controls.EditPatient(MW_CN), False)
@@ -150,11 +150,11 @@ Namespace UI
 		''' location is empty, and returns True after the dialog closes.
 		''' </summary>
 		Public Function ShowCheckOutDialog(ByVal Owner As System.Windows.Forms.IWin32Window) As Boolean
-			Init_frmCheckOut(frmCheckOut)
-			Dim frm As fCheckOut = frmCheckOut
 			Me.PatientID = PatientID
 			If Me.PatientID = 0 Then Return False
 			If Me.DataLocation = "" Then Return False
+			Init_frmCheckOut(frmCheckOut)
+			Dim frm As fCheckOut = frmCheckOut
 
 			frm.LockWindow = True
 			frm.SuspendLayout()
@@ -162,8 +162,8 @@ Namespace UI
 			With frm
 				.PatientID = Me.PatientID
 				.DataLocation = Me.DataLocation
-				If AP_CN IsNot Nothing Then AP_CN.Open()
-				If MW_CN IsNot Nothing Then MW_CN.Open()
+				If AP_CN IsNot Nothing AndAlso AP_CN.State = ConnectionState.Closed Then AP_CN.Open()
+				If MW_CN IsNot Nothing AndAlso MW_CN.State = ConnectionState.Closed Then MW_CN.Open()
 
 				' Status Check & Patient Info
 				.AddStep(New Controls.ViewPatient(MW_CN), New Controls.EditPatient(MW_CN), False)
@@ -302,7 +302,7 @@ Namespace UI
 		End Sub
 
 		Private Sub UnlinkEvents(ByRef frm As fCheckOut)
-			If frmCheckOut IsNot Nothing Then
+			If frm IsNot Nothing Then
 				RemoveHandler frm.FormIsClosing, AddressOf frmCheckOut_FormIsClosing
 			End If
 		End Sub

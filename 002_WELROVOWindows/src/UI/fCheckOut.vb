@@ -187,8 +187,12 @@ Partial Friend Class fCheckOut
     End Sub
 
     Private Sub _Steps_PageRemoved(ByVal CurrentStep As CheckInOutStep) Handles _Steps.PageRemoved
-        ' Runs before the step is disposed, while ViewerFrame is still set.
+        ' Runs before the step is disposed, while ViewerFrame and EditorPage are still set. Both
+        ' come off the form and are disposed with the viewer page in the frame.
         TaskPane1.TaskFrames.Remove(CurrentStep.ViewerFrame)
+        Me.pnlContent.Controls.Remove(CurrentStep.EditorPage)
+        CurrentStep.ViewerFrame.Dispose()
+        CurrentStep.EditorPage.Dispose()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
@@ -267,7 +271,7 @@ Partial Friend Class fCheckOut
                 AddHandler .ChangeCoverage, AddressOf ChangeCoverage_Clicked
             End If
 
-            If (ExEvt And HandledEvents.ChangeCoverage) <> 0 Then
+            If (ExEvt And HandledEvents.SelectToothNumber) <> 0 Then
                 AddHandler .SelectToothNumber, AddressOf SelectToothNumber_Clicked
             End If
 
@@ -324,7 +328,7 @@ Partial Friend Class fCheckOut
                 RemoveHandler .ChangeCoverage, AddressOf ChangeCoverage_Clicked
             End If
 
-            If (ExEvt And HandledEvents.ChangeCoverage) <> 0 Then
+            If (ExEvt And HandledEvents.SelectToothNumber) <> 0 Then
                 RemoveHandler .SelectToothNumber, AddressOf SelectToothNumber_Clicked
             End If
 
@@ -450,8 +454,9 @@ Partial Friend Class fCheckOut
             End If
 
         Catch err As Exception
-            ' Any error during the switch is swallowed. The Finally block still shows whichever
-            ' step CurrentStep holds, which is already the new one if DisplayData threw.
+            ' Any error during the switch is shown to the user. The Finally block still shows
+            ' whichever step CurrentStep holds, which is already the new one if DisplayData threw.
+            WELROVO.CodeModules.StandardCode.DisplayErrorMessage(err)
             Exit Sub
         Finally
             'Always Set the Current step Fixed. Reset the forms Disabled property and

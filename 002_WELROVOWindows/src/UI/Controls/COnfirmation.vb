@@ -209,9 +209,10 @@ Namespace UI.Controls
         End Sub
 
         Protected Overrides Function GetReadCommand() As String
-            ' The # delimiters mark a Jet date literal, and the leading = makes the test an exact
-            ' match on today's date.
-            Dim strDate As String = "=#" & DateTime.Today & "#"
+            ' The # delimiters mark a Jet date literal, which Jet reads month first, so today is
+            ' written m/d/y whatever the regional date format. The leading = makes the test an
+            ' exact match on today's date.
+            Dim strDate As String = "=#" & DateTime.Today.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
 
             ' With aggregates and no GROUP BY, this always returns exactly one row. When nothing
             ' matches, the count is 0 and the sum is Null. Rows whose traBil is Null fail the

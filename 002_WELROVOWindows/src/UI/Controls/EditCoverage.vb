@@ -366,43 +366,48 @@ Friend NotInheritable Class EditCoverage
         CloseConnection = (Connection.State = ConnectionState.Closed)
 
         If CloseConnection Then Connection.Open()
+        SaveData = True
+        Try
 
-        'Primary Patient
-        If cboPriCov.SelectedIndex > 0 Then
+            'Primary Patient
+            If cboPriCov.SelectedIndex > 0 Then
 
-            ' The base SaveData runs whatever GetUpdateCommand returns. Each SetUpdateCommand must
-            ' therefore come directly before its MyBase.SaveData call.
-            Me.SetUpdateCommand(UpdateCommands.PrimaryPatient)
-            MyBase.SaveData(RecordID)
+                ' The base SaveData runs whatever GetUpdateCommand returns. Each SetUpdateCommand must
+                ' therefore come directly before its MyBase.SaveData call.
+                Me.SetUpdateCommand(UpdateCommands.PrimaryPatient)
+                SaveData = MyBase.SaveData(RecordID) And SaveData
 
-            'Primary Subscriber
-            Me.SetUpdateCommand(UpdateCommands.PrimarySubscriber)
-            MyBase.SaveData(RecordID)
+                'Primary Subscriber
+                Me.SetUpdateCommand(UpdateCommands.PrimarySubscriber)
+                SaveData = MyBase.SaveData(RecordID) And SaveData
 
-            'Primary Insurance
-            Me.SetUpdateCommand(UpdateCommands.PrimaryInsurance)
-            MyBase.SaveData(RecordID)
+                'Primary Insurance
+                Me.SetUpdateCommand(UpdateCommands.PrimaryInsurance)
+                SaveData = MyBase.SaveData(RecordID) And SaveData
 
-            ' Secondary values are written only inside the primary branch.
-            If cboSecCov.SelectedIndex > 0 Then
-                'Secondary Patient
-                Me.SetUpdateCommand(UpdateCommands.SecondaryPatient)
-                MyBase.SaveData(RecordID)
+                ' Secondary values are written only inside the primary branch.
+                If cboSecCov.SelectedIndex > 0 Then
+                    'Secondary Patient
+                    Me.SetUpdateCommand(UpdateCommands.SecondaryPatient)
+                    SaveData = MyBase.SaveData(RecordID) And SaveData
 
-                'Secondary Subscriber
-                Me.SetUpdateCommand(UpdateCommands.SecondarySubscriber)
-                MyBase.SaveData(RecordID)
+                    'Secondary Subscriber
+                    Me.SetUpdateCommand(UpdateCommands.SecondarySubscriber)
+                    SaveData = MyBase.SaveData(RecordID) And SaveData
 
-                'Secondary Insurance
-                Me.SetUpdateCommand(UpdateCommands.SecondaryInsurance)
-                MyBase.SaveData(RecordID)
+                    'Secondary Insurance
+                    Me.SetUpdateCommand(UpdateCommands.SecondaryInsurance)
+                    SaveData = MyBase.SaveData(RecordID) And SaveData
+                End If
+
             End If
 
-        End If
-
-        'Close the Connection if it was opened here
-        If CloseConnection Then Connection.Close()
-        Return True
+            ' A failed part keeps the page marked as changed, so the next save tries again.
+            If Not SaveData Then _NeedToSave = True
+        Finally
+            'Close the Connection if it was opened here
+            If CloseConnection Then Connection.Close()
+        End Try
 
     End Function
     Private Sub SetupDisplay()

@@ -264,7 +264,7 @@ Namespace UI.Controls
             '
             'txtCity
             '
-            Me.txtCity.BuddyLabel = Nothing
+            Me.txtCity.BuddyLabel = Me.lblCity
             Me.txtCity.BuddyLabelText = "City"
             Me.txtCity.DBCColumn = "City"
             Me.txtCity.DBCDataValue = ""

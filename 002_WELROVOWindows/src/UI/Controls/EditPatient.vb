@@ -57,12 +57,12 @@ Namespace UI.Controls
                      ", PATABLE.pHomEma=" & String_to_SQL(txtHEmail.DBCDataValue) & _
                      ", PATABLE.pBusPho1=" & String_to_SQL(txtWPhone.DBCDataValue) & _
                      ", PATABLE.pBusEma=" & String_to_SQL(txtWEmail.DBCDataValue) & _
-                     ", PATABLE.pBIRDAT=#" & If(IsDate(txtBirthDate.DBCDataValue), CStr(CDate(txtBirthDate.DBCDataValue)), "") & "#" & _
+                     ", PATABLE.pBIRDAT=#" & If(IsDate(txtBirthDate.DBCDataValue), CDate(txtBirthDate.DBCDataValue).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture), "") & "#" & _
                      ", PATABLE.pMEDALE=" & String_to_SQL(txtAlerts.DBCDataValue) & _
                      ", PATABLE.pSSN=" & String_to_SQL(txtSSN.DBCDataValue) & ""
 
             If bAlertChanged Then
-                SqlStr = SqlStr & ", PATABLE.pMEDALEUPD=#" & Date.Today & "# "
+                SqlStr = SqlStr & ", PATABLE.pMEDALEUPD=#" & Date.Today.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# "
             End If
 
             SqlStr = SqlStr & " WHERE (((PATABLE.pID)=" & RecordID & "))"

@@ -27,7 +27,7 @@ Public Enum HandledEvents As Integer
     SelectServiceCode = 4
     AddTreatmentCode = 8
     ChangeCoverage = 16
-    SelectToothNumber = 16
+    SelectToothNumber = 4096
     SelectUDDBS = 32
     SelectProvider = 64
     SelectDollarAmount = 128

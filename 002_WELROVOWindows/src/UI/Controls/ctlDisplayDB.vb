@@ -178,7 +178,10 @@ Friend Class ctlDisplayDB
             MyBase.DataLocation = DataLocation
             MyBase.RecordID = RecordID
 
-            ct = New Threading.Thread(AddressOf LoadDataAsyncProc)
+            ct = New Threading.Thread(Sub()
+                                          LoadDataAsyncProc()
+                                          LoadingData = False
+                                      End Sub)
             With ct
                 ' A background thread does not keep the application running after the forms close.
                 .IsBackground = True
@@ -188,6 +191,8 @@ Friend Class ctlDisplayDB
                 ' The priority is read at start, so later changes do not affect a thread already
                 ' running.
                 .Priority = AsyncLoadPriority
+                ' Set before Start, so a second call made while this load runs is dropped.
+                LoadingData = True
                 .Start()
             End With 'ct
         End With 'cDBUtils

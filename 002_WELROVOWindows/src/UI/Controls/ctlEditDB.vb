@@ -112,7 +112,7 @@ Namespace UI.Controls
         ''' </summary>
         <System.ComponentModel.Category("Navigation Setup"), _
        System.ComponentModel.Description("Determins if the Finish button is available to the end user"), _
-       System.ComponentModel.DefaultValue(False)> _
+       System.ComponentModel.DefaultValue(True)> _
         Public Overridable Property AllowFinish() As Boolean
             Get
                 Return _AllowFinish
@@ -164,18 +164,24 @@ Namespace UI.Controls
             Return SaveData(RecordID)
         End Function
 
+        Private ReadOnly SaveLock As New Object
+
         Public Overridable Function UpdateDataAsync(ByVal RecordID As Integer, ByVal DataLocation As String) As Boolean
             ' Same guards as UpdateData, so an async call with nothing to save starts no thread.
             If LoadingData Then Return True
             If Not _NeedToSave Then Return True
-            ' SaveDataAsync takes no arguments and reads these properties instead. They must be
-            ' set before Start, and a second call before the thread reads them would overwrite
-            ' them.
-            Me.DataLocation = DataLocation
-            Me.RecordID = RecordID
+            ' SaveDataAsync takes no arguments and reads these properties instead. Each thread sets
+            ' them itself and saves while holding SaveLock, so a second call cannot overwrite the
+            ' record or folder of a save that is still running.
             ' A background thread does not keep the process alive on exit, so a save still running
             ' at shutdown can be cut off.
-            Dim TrdUpd As New Threading.Thread(AddressOf SaveDataAsync)
+            Dim TrdUpd As New Threading.Thread(Sub()
+                                                   SyncLock SaveLock
+                                                       Me.DataLocation = DataLocation
+                                                       Me.RecordID = RecordID
+                                                       SaveDataAsync()
+                                                   End SyncLock
+                                               End Sub)
             With TrdUpd
                 .IsBackground = True
                 TrdUpd.Name = Me.Name & "Update"
