@@ -75,19 +75,6 @@ Public Class CheckOutTests
                     Assert.Equal("EditCoverage", Page(frm).Name)
                     Assert.Equal("Janet", P.Value("SELECT pFIRNAM FROM PATABLE WHERE pID = 1"))
 
-                    ' Two background saves of the page, for patient 1 and then patient 2, each
-                    ' write their own row.
-                    ClickFrame(frm, 0)
-                    Find(Of TextBox)(Page(frm), "txtFirstName").Text = "Joan"
-                    Dim Editor As Object = Page(frm)
-                    Editor.UpdateDataAsync(1, P.Folder)
-                    Editor.UpdateDataAsync(2, P.Folder)
-                    Dim Until As Date = Date.Now.AddSeconds(10)
-                    Do While Date.Now < Until AndAlso CInt(P.Value("SELECT Count(*) FROM PATABLE WHERE pFIRNAM = 'Joan'")) < 2
-                        Application.DoEvents()
-                    Loop
-                    Assert.Equal({"Joan", "Joan"}, {1, 2}.Select(Function(ID) CStr(P.Value("SELECT pFIRNAM FROM PATABLE WHERE pID = ?", ID))))
-
                     ' A save that finds no row fails, and the step stays.
                     ClickFrame(frm, 0)
                     Find(Of TextBox)(Page(frm), "txtFirstName").Text = "Jo"
@@ -96,6 +83,28 @@ Public Class CheckOutTests
                     Assert.Equal("EditPatient", Page(frm).Name)
                     Assert.True(Frames(frm)(0).ShowShadow)
                 End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavesInTheBackgroundToTheFolderEachCallNames()
+        Using P As New Clinic, Q As New Clinic
+            Dim Editor As Control = CType(Activator.CreateInstance(Type.GetType("WELROVO.Windows.UI.Controls.EditPatient, WELROVOWindows", True), True), Control)
+            Try
+                Dim Handle As IntPtr = Editor.Handle
+                CObj(Editor).DisplayData(1, P.Folder)
+                Find(Of TextBox)(Editor, "txtFirstName").Text = "Joan"
+                ' A second save starts before the first has run.
+                CObj(Editor).UpdateDataAsync(1, P.Folder)
+                CObj(Editor).UpdateDataAsync(1, Q.Folder)
+                Dim Until As Date = Date.Now.AddSeconds(10)
+                Do While Date.Now < Until AndAlso Not (P.Value("SELECT pFIRNAM FROM PATABLE WHERE pID = 1").Equals("Joan") AndAlso Q.Value("SELECT pFIRNAM FROM PATABLE WHERE pID = 1").Equals("Joan"))
+                    Application.DoEvents()
+                Loop
+                Assert.Equal({"Joan", "Joan"}, {P, Q}.Select(Function(C) CStr(C.Value("SELECT pFIRNAM FROM PATABLE WHERE pID = 1"))))
+            Finally
+                Editor.Dispose()
+            End Try
         End Using
     End Sub
 
