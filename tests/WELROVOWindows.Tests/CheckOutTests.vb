@@ -109,6 +109,16 @@ Public Class CheckOutTests
     End Sub
 
     <Fact>
+    Public Sub TheDesignerWritesAFinishButtonTurnedOff()
+        Using Editor As Control = CType(Activator.CreateInstance(Type.GetType("WELROVO.Windows.UI.Controls.ctlEditDB, WELROVOWindows", True), True), Control)
+            Dim AllowFinish As ComponentModel.PropertyDescriptor = ComponentModel.TypeDescriptor.GetProperties(Editor)("AllowFinish")
+            Assert.True(CBool(AllowFinish.GetValue(Editor)))
+            AllowFinish.SetValue(Editor, False)
+            Assert.True(AllowFinish.ShouldSerializeValue(Editor))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EditsThePatientAndSavesIt()
         Using P As New Clinic, Host As CheckOut = NewHost(P)
             Dim Asked As New List(Of String)

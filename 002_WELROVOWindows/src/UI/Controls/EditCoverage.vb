@@ -367,47 +367,45 @@ Friend NotInheritable Class EditCoverage
 
         If CloseConnection Then Connection.Open()
         SaveData = True
-        Try
 
-            'Primary Patient
-            If cboPriCov.SelectedIndex > 0 Then
+        'Primary Patient
+        If cboPriCov.SelectedIndex > 0 Then
 
-                ' The base SaveData runs whatever GetUpdateCommand returns. Each SetUpdateCommand must
-                ' therefore come directly before its MyBase.SaveData call.
-                Me.SetUpdateCommand(UpdateCommands.PrimaryPatient)
+            ' The base SaveData runs whatever GetUpdateCommand returns. Each SetUpdateCommand must
+            ' therefore come directly before its MyBase.SaveData call.
+            Me.SetUpdateCommand(UpdateCommands.PrimaryPatient)
+            SaveData = MyBase.SaveData(RecordID) And SaveData
+
+            'Primary Subscriber
+            Me.SetUpdateCommand(UpdateCommands.PrimarySubscriber)
+            SaveData = MyBase.SaveData(RecordID) And SaveData
+
+            'Primary Insurance
+            Me.SetUpdateCommand(UpdateCommands.PrimaryInsurance)
+            SaveData = MyBase.SaveData(RecordID) And SaveData
+
+            ' Secondary values are written only inside the primary branch.
+            If cboSecCov.SelectedIndex > 0 Then
+                'Secondary Patient
+                Me.SetUpdateCommand(UpdateCommands.SecondaryPatient)
                 SaveData = MyBase.SaveData(RecordID) And SaveData
 
-                'Primary Subscriber
-                Me.SetUpdateCommand(UpdateCommands.PrimarySubscriber)
+                'Secondary Subscriber
+                Me.SetUpdateCommand(UpdateCommands.SecondarySubscriber)
                 SaveData = MyBase.SaveData(RecordID) And SaveData
 
-                'Primary Insurance
-                Me.SetUpdateCommand(UpdateCommands.PrimaryInsurance)
+                'Secondary Insurance
+                Me.SetUpdateCommand(UpdateCommands.SecondaryInsurance)
                 SaveData = MyBase.SaveData(RecordID) And SaveData
-
-                ' Secondary values are written only inside the primary branch.
-                If cboSecCov.SelectedIndex > 0 Then
-                    'Secondary Patient
-                    Me.SetUpdateCommand(UpdateCommands.SecondaryPatient)
-                    SaveData = MyBase.SaveData(RecordID) And SaveData
-
-                    'Secondary Subscriber
-                    Me.SetUpdateCommand(UpdateCommands.SecondarySubscriber)
-                    SaveData = MyBase.SaveData(RecordID) And SaveData
-
-                    'Secondary Insurance
-                    Me.SetUpdateCommand(UpdateCommands.SecondaryInsurance)
-                    SaveData = MyBase.SaveData(RecordID) And SaveData
-                End If
-
             End If
 
-            ' A failed part keeps the page marked as changed, so the next save tries again.
-            If Not SaveData Then _NeedToSave = True
-        Finally
-            'Close the Connection if it was opened here
-            If CloseConnection Then Connection.Close()
-        End Try
+        End If
+
+        ' A failed part keeps the page marked as changed, so the next save tries again.
+        If Not SaveData Then _NeedToSave = True
+
+        'Close the Connection if it was opened here
+        If CloseConnection Then Connection.Close()
 
     End Function
     Private Sub SetupDisplay()
