@@ -65,6 +65,7 @@ Module Registry_Code
         ' SetValue picks the registry kind from the runtime type: Integer is stored as DWORD and
         ' String as REG_SZ.
         REG.SetValue(sValueName, ValueSetting)
+        REG.Close()
         REG = Nothing
     End Sub
     'Write Registry Settings For Specified Key:
@@ -96,23 +97,24 @@ Module Registry_Code
         If REG Is Nothing Then REG = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(SW_ROOT & KeyName)
         GetKeyValueFromRoot = ""
         Try
-            ' A missing value returns Nothing. The default is then written back, so later reads
-            ' find a stored value.
+            ' A missing value returns Nothing. The default is then written back to KeyName, so
+            ' later reads find a stored value.
             GetKeyValueFromRoot = REG.GetValue(ValueName)
             If GetKeyValueFromRoot Is Nothing Then
                 GetKeyValueFromRoot = DefaultValue
-                SetKeyValue(KeyName, ValueName, GetKeyValueFromRoot)
+                SetKeyValue(RegHive.CurrentUser, KeyName, "", ValueName, GetKeyValueFromRoot)
             End If
             ' A blank stored value such as "  " is replaced by the default and rewritten, unless
             ' the default is that same text.
             If GetKeyValueFromRoot.Trim = "" AndAlso GetKeyValueFromRoot <> DefaultValue Then
                 GetKeyValueFromRoot = DefaultValue
-                SetKeyValue(KeyName, ValueName, GetKeyValueFromRoot)
+                SetKeyValue(RegHive.CurrentUser, KeyName, "", ValueName, GetKeyValueFromRoot)
             End If
         Catch
             GetKeyValueFromRoot = DefaultValue
-            SetKeyValue(KeyName, ValueName, GetKeyValueFromRoot)
+            SetKeyValue(RegHive.CurrentUser, KeyName, "", ValueName, GetKeyValueFromRoot)
         End Try
+        REG.Close()
         REG = Nothing
     End Function
     'Read Registry Settings From Specified Key:
@@ -129,16 +131,18 @@ Module Registry_Code
             Case RegHive.LocalMachine
                 REG = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(sRoot & sKeyName, False)
         End Select
-        If REG Is Nothing Then
-            Select Case Hive
-                Case RegHive.CurrentUser
-                    REG = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(sRoot & sKeyName)
-                Case RegHive.LocalMachine
-                    REG = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(sRoot & sKeyName)
-            End Select
-        End If
         GetKeyValue = ""
+        ' A key that cannot be created (no write access) lands in Catch too, and the default is
+        ' returned.
         Try
+            If REG Is Nothing Then
+                Select Case Hive
+                    Case RegHive.CurrentUser
+                        REG = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(sRoot & sKeyName)
+                    Case RegHive.LocalMachine
+                        REG = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(sRoot & sKeyName)
+                End Select
+            End If
             ' A missing value reads as Nothing and is replaced by the default, which is then
             ' stored.
             GetKeyValue = REG.GetValue(ValueName)
@@ -154,8 +158,13 @@ Module Registry_Code
             End If
         Catch
             GetKeyValue = DefaultValue
-            SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Try
+                SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Catch
+                ' No write access: the default is returned unsaved.
+            End Try
         End Try
+        If REG IsNot Nothing Then REG.Close()
         REG = Nothing
     End Function
     Public Function GetKeyValue(ByVal Hive As RegHive, _
@@ -171,23 +180,32 @@ Module Registry_Code
             Case RegHive.LocalMachine
                 REG = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(sRoot & sKeyName, False)
         End Select
-        If REG Is Nothing Then
-            Select Case Hive
-                Case RegHive.CurrentUser
-                    REG = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(sRoot & sKeyName)
-                Case RegHive.LocalMachine
-                    REG = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(sRoot & sKeyName)
-            End Select
-        End If
         GetKeyValue = DefaultValue
         Try
-            ' A stored value that cannot convert to Integer throws, and the default is then
-            ' written back as a DWORD.
-            GetKeyValue = REG.GetValue(ValueName)
+            If REG Is Nothing Then
+                Select Case Hive
+                    Case RegHive.CurrentUser
+                        REG = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(sRoot & sKeyName)
+                    Case RegHive.LocalMachine
+                        REG = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(sRoot & sKeyName)
+                End Select
+            End If
+            ' A missing value keeps the default, which is then stored. A stored value that
+            ' cannot convert to Integer throws, and the default is then written back as a DWORD.
+            If REG.GetValue(ValueName) Is Nothing Then
+                SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Else
+                GetKeyValue = REG.GetValue(ValueName)
+            End If
         Catch
             GetKeyValue = DefaultValue
-            SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Try
+                SetKeyValue(Hive, sRoot, sKeyName, ValueName, GetKeyValue)
+            Catch
+                ' No write access: the default is returned unsaved.
+            End Try
         End Try
+        If REG IsNot Nothing Then REG.Close()
         REG = Nothing
     End Function
     Public Function GetKeyValue(ByVal sKeyName As String, _
@@ -204,6 +222,7 @@ Module Registry_Code
 
         REG = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(SW_ROOT & sKeyName, True)
         If REG Is Nothing Then REG = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(SW_ROOT & sKeyName)
+        REG.Close()
         REG = Nothing
     End Sub
 

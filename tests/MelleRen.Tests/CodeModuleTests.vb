@@ -1,0 +1,29 @@
+Imports Microsoft.Win32
+
+''' <summary>
+''' MelleRen's registry settings (Mono keeps the registry in files: ~/.mono/registry and
+''' /etc/mono/registry), its flag writes to MOGOWIN.MDB, and the bound-form save.
+''' </summary>
+Public Class CodeModuleTests
+
+    <Fact>
+    Public Sub RegistryReads_ReturnAndStoreTheDefault()
+        Dim Key As String = "Tests" & Guid.NewGuid().ToString("N")
+        Assert.Equal(3, MelleRen.CodeModules.Registry_Code.GetKeyValue(Key, "Count", 3))
+        Assert.Equal(3, CInt(Registry.CurrentUser.OpenSubKey(MelleRen.CodeModules.Registry_Code.SW_ROOT & Key).GetValue("Count")))
+        Assert.Equal(3, MelleRen.CodeModules.Registry_Code.GetKeyValue(Key, "Count", 7))
+
+        ' A file where Mono's machine hive keeps the key's folder: the key can't be created, as
+        ' for a user without write access to HKEY_LOCAL_MACHINE.
+        Dim Blocker As String = "/etc/mono/registry/LocalMachine/software/welrovo, inc./" & Key.ToLower()
+        Directory.CreateDirectory(Path.GetDirectoryName(Blocker))
+        File.WriteAllText(Blocker, "")
+        Try
+            Assert.Equal("x", MelleRen.CodeModules.Registry_Code.GetKeyValue(MelleRen.CodeModules.Registry_Code.RegHive.LocalMachine, "", Key, "Name", "x"))
+            Assert.Equal(4, MelleRen.CodeModules.Registry_Code.GetKeyValue(MelleRen.CodeModules.Registry_Code.RegHive.LocalMachine, "", Key, "Count", 4))
+        Finally
+            File.Delete(Blocker)
+        End Try
+    End Sub
+
+End Class
