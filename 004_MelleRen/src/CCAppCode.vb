@@ -6,7 +6,8 @@ Imports System.Windows.Forms
 Module CCAppCode
 
     ''' <summary>
-    ''' DataAccess opens mogowin.mdb under this folder, and Main sets it before any page is created.
+    ''' DataAccess opens mogowin.mdb under this folder (or its DT\PR subfolder), and Main sets it
+    ''' before any page is created.
     ''' </summary>
     Public DATA_PATH As String = ""
     Public EXE_PATH As String = ""

@@ -26,4 +26,19 @@ Public Class CodeModuleTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FlagWrite_FindsMogowinInTheDataFolderItsSubfolder()
+        Dim Folder As String = NewDataFolder()
+        Directory.CreateDirectory(Path.Combine(Folder, "DT", "PR"))
+        File.Move(Path.Combine(Folder, "MOGOWIN.MDB"), Path.Combine(Folder, "DT", "PR", "MOGOWIN.MDB"))
+        CCAppCode.DATA_PATH = Folder & "\"
+        Assert.True(CCAppCode.DataPath_Is_Valid())
+        Assert.True(MelleRen.CodeModules.DataAccess.SetFlagTableOption("Tests", "Flag", 5, False))
+        Dim T As New DataTable
+        Using CN As New OleDb.OleDbConnection(Connect_Jet40(Folder & "\DT\PR\MOGOWIN.MDB"))
+            Call New OleDb.OleDbDataAdapter("SELECT FlaFla FROM FlagTable WHERE FlaCat='Tests' AND FlaNam='Flag'", CN).Fill(T)
+        End Using
+        Assert.Equal(5, CInt(T.Rows.Cast(Of DataRow).Single()(0)))
+    End Sub
+
 End Class

@@ -43,7 +43,7 @@ Module DataAccess
         If CreateIndex Then
             ' The index name is always "IX_" followed by the field name, so Phone gives IX_Phone.
             U = Issue_NonQuery_Command(CN, "CREATE INDEX [IX_" & FieldName & "] ON [" & _
-              TableName & "] (" & FieldName & ")")
+              TableName & "] ([" & FieldName & "])")
             Application.DoEvents()
         End If
     End Sub
@@ -148,8 +148,9 @@ Module DataAccess
     End Function
     Public Function SetFlagTableOption(ByVal Category As String, ByVal FlagName As String, _
       ByVal OptionValue As Integer, ByVal StationSpecific As Boolean) As Boolean
-        ' Each call builds its own connection to mogowin.mdb under DATA_PATH.
-        Dim CN As New OleDbConnection(Connect_Jet40(Shlwapi_Paths.AddBackslash(DATA_PATH) & "mogowin.mdb"))
+        ' Each call builds its own connection to mogowin.mdb under DATA_PATH, or under its DT\PR
+        ' subfolder when it is there only, as DataPath_Is_Valid accepts.
+        Dim CN As New OleDbConnection(Connect_Jet40(Shlwapi_Paths.AddBackslash(DATA_PATH) & IIf(Shlwapi_Paths.FileExists(Shlwapi_Paths.AddBackslash(DATA_PATH) & "mogowin.mdb"), "", "DT\PR\") & "mogowin.mdb"))
         Dim R As Boolean
         Dim SQL As String
 
@@ -196,7 +197,7 @@ Module DataAccess
     ''' <remarks></remarks>
     Public Function SetFlagTableOption(ByVal Category As String, ByVal FlagName As String, _
       ByVal OptionValue As String, ByVal StationSpecific As Boolean) As Boolean
-        Dim CN As New OleDbConnection(Connect_Jet40(Shlwapi_Paths.AddBackslash(DATA_PATH) & "mogowin.mdb"))
+        Dim CN As New OleDbConnection(Connect_Jet40(Shlwapi_Paths.AddBackslash(DATA_PATH) & IIf(Shlwapi_Paths.FileExists(Shlwapi_Paths.AddBackslash(DATA_PATH) & "mogowin.mdb"), "", "DT\PR\") & "mogowin.mdb"))
         Dim R As Boolean
         Dim SQL As String
 
