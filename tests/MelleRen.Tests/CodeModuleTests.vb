@@ -41,4 +41,20 @@ Public Class CodeModuleTests
         Assert.Equal(5, CInt(T.Rows.Cast(Of DataRow).Single()(0)))
     End Sub
 
+    <Fact>
+    Public Sub BoundFormSave_KeyZeroAddsARowBesideTheOnesFound()
+        CCAppCode.DATA_PATH = NewDataFolder() & "\"
+        Using F As New MelleRen.UI.BaseForm, T As New FormattedTextBox With {.DBCColumn = "cca2BusNam"}
+            F.Controls.Add(T)
+            F.DBConnection = New OleDb.OleDbConnection(Connect_Jet40(CCAppCode.DATA_PATH & "CCSetup.mdb"))
+            F.DBSource = "CCApp2Table" : F.DBKeyColumn = "cca2ID" : F.DBSearchColumn = "cca2AppID" : F.DBSearchValue = 7
+            T.Text = "First"
+            Assert.True(New MelleRen.Data.DataBoundControlUtilities().SaveDBForm(F))
+            ' Key 0 is a new record, though the search column finds the first one.
+            T.Text = "Second"
+            Assert.True(New MelleRen.Data.DataBoundControlUtilities().SaveDBForm(F))
+        End Using
+        Assert.Equal({"First", "Second"}, Query("SELECT cca2BusNam FROM CCApp2Table WHERE cca2AppID=7 ORDER BY cca2ID").Rows.Cast(Of DataRow).Select(Function(R) CStr(R(0))))
+    End Sub
+
 End Class

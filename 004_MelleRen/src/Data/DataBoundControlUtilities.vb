@@ -28,14 +28,13 @@ Friend Class DataBoundControlUtilities
         If dbConnection.ConnectionString = "" Then
             Return False
         End If
+        If iDBform.DBSource = "" Then
+            Return False
+        End If
 
         Dim bAlreadyOpen As Boolean = dbConnection.State = ConnectionState.Closed
         If bAlreadyOpen Then
             dbConnection.Open()
-        End If
-
-        If iDBform.DBSource = "" Then
-            Return False
         End If
 
         Dim strNameOfTable As String = "FROM " & iDBform.DBSource & " "
@@ -114,7 +113,7 @@ Friend Class DataBoundControlUtilities
 
             SaveBoundFieldsToDatabase(WinForm.Controls, newRow)
 
-            If theTable.Rows.Count = 0 Then
+            If newRow.RowState = DataRowState.Detached Then
                 theTable.Rows.Add(newRow)
             End If
 
