@@ -79,6 +79,35 @@ Public Class PageTests
     End Sub
 
     <Fact>
+    Public Sub DataPages_ReportTheirLoad_AHiddenFieldDoesNotHoldNext()
+        NewDataFolder()
+        RunMain(Sub(F)
+                    Click(F.cmdNext)
+                    With Page(Of CCAppLogin)(F)
+                        Assert.True(.LoadPageData())
+                        .txtLoginName.Text = "drlee" : .txtPassword.Text = "molar42" : .txtPassword2.Text = "molar42" : .txtHint.Text = "x"
+                    End With
+                    Click(F.cmdNext)
+                    With Page(Of CCAppStep1)(F)
+                        Assert.True(.LoadPageData())
+                        .txtWebsite.Visible = False
+                        .txtName.Text = "Lee Dental" : .txtPriCon.Text = "Ann Lee" : .txtAddr.Text = "1 Main St"
+                        .txtCity.Text = "Springfield" : .txtSta.Text = "IL" : .txtZip.Text = "62701"
+                        .txtPho1.Text = "217-555-0100" : .txtFTIN.Text = "12-3456789"
+                        Assert.True(F.cmdNext.Enabled)
+                        Assert.Equal(Drawing.Color.Black, .txtWebsite.ForeColor)
+                    End With
+                    Click(F.cmdNext)
+                    Assert.True(Page(Of CCAppStep3)(F).LoadPageData())
+                    FillOwnerAndBankPages(F)
+                    Assert.True(Page(Of CCAppStep5)(F).LoadPageData())
+                    Click(F.cmdBack)
+                    Assert.True(Page(Of CCAppStep4)(F).LoadPageData())
+                    Assert.Equal("First Bank", Page(Of CCAppStep4)(F).TextBox14.Text)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Cancel_AsksToSave_CancelStays_NoLeaves_YesSaves()
         NewDataFolder()
         RunMain(Sub(F)

@@ -84,10 +84,10 @@ Friend Class BaseCCAppStep
         Dim bRetVal As Boolean = True
         Dim iControl As Integer
         For iControl = 0 To Controls.Count - 1
-            ' This is a valid control
+            ' This is a valid control; a hidden one is not checked
             If TypeOf Controls.Item(iControl) Is IFormattedControl Then
                 With CType(Controls.Item(iControl), IFormattedControl)
-                    If .Visible AndAlso .IsValid Then
+                    If Not .Visible OrElse .IsValid Then
                         ToolTip1.SetToolTip(CType(Controls(iControl), Control), "")
                         Controls.Item(iControl).ForeColor = Color.Black
                     Else

@@ -91,9 +91,9 @@ Namespace UI.Wizards.Pages
             If bFromCancelButton Then Return True
             If Me.txtPassword2.Visible Then
                 ' The new-login path runs only while the retype box is visible, which SetupScreen
-                ' shows only for a new login. The first password is trimmed before comparing, but
-                ' the retype box is not.
-                If (txtPassword.Text.Trim <> txtPassword2.Text) Then
+                ' shows only for a new login. Both passwords are compared as typed, as the first
+                ' one is stored.
+                If (txtPassword.Text <> txtPassword2.Text) Then
                     Me.lblFailure.Text = "The passwords you entered do not match." & vbNewLine & _
                                          "Please re-enter the password and then click next"
                     ' Only the retype box is cleared, so CheckSetFocus finds the name and password
@@ -176,7 +176,7 @@ Namespace UI.Wizards.Pages
         End Sub
 
         Public Overrides Function LoadPageData() As Boolean
-            MyBase.LoadPageData()
+            LoadPageData = MyBase.LoadPageData()
 
             Me.txtLoginName.Text = ""
             Me.txtPassword.Text = ""

@@ -18,7 +18,7 @@ Friend Class CCAppStep1
 #End Region
 
     Public Overrides Function LoadPageData() As Boolean
-        MyBase.LoadPageData()
+        LoadPageData = MyBase.LoadPageData()
 
         ' Without an IDataBoundForm parent, nothing is loaded.
         If TypeOf Me.ParentForm Is IDataBoundForm Then

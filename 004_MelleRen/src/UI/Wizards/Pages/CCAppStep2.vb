@@ -13,7 +13,7 @@ Friend Class CCAppStep2
 #End Region
 
     Public Overrides Function LoadPageData() As Boolean
-        MyBase.LoadPageData()
+        LoadPageData = MyBase.LoadPageData()
         Dim f As MelleRen.Data.IDataBoundForm
 
         If TypeOf Me.ParentForm Is MelleRen.Data.IDataBoundForm Then

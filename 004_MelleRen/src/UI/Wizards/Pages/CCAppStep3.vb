@@ -18,7 +18,7 @@ Friend Class CCAppStep3
     End Sub
 
     Public Overrides Function LoadPageData() As Boolean
-        MyBase.LoadPageData()
+        LoadPageData = MyBase.LoadPageData()
 
         ' Without an IDataBoundForm parent, no table is set and nothing loads.
         If TypeOf ParentForm Is IDataBoundForm Then

@@ -14,7 +14,7 @@ Friend Class CCAppStep4
     End Sub
 
     Public Overrides Function LoadPageData() As Boolean
-        MyBase.LoadPageData()
+        LoadPageData = MyBase.LoadPageData()
 
         ' Pages hosted in a form that is not an IDataBoundForm load nothing.
         If TypeOf Me.ParentForm Is IDataBoundForm Then

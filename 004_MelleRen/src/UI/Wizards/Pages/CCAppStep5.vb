@@ -21,7 +21,7 @@ Friend Class CCAppStep5
 
 #Region "Form Load"
     Public Overrides Function LoadPageData() As Boolean
-        MyBase.LoadPageData()
+        LoadPageData = MyBase.LoadPageData()
 
         If TypeOf Me.ParentForm Is IDataBoundForm Then
             With CType(Me.ParentForm, IDataBoundForm)

@@ -19,7 +19,7 @@ Friend Class CCAppStep5_1
     End Property
 
     Public Overrides Function LoadPageData() As Boolean
-        MyBase.LoadPageData()
+        LoadPageData = MyBase.LoadPageData()
 
         ' Without an IDataBoundForm parent nothing is loaded and the boxes keep their designer
         ' state.

@@ -12,7 +12,7 @@ Friend Class CCAppStep6
 
     Public Overrides Function LoadPageData() As Boolean
 
-        MyBase.LoadPageData()
+        LoadPageData = MyBase.LoadPageData()
 
         'Grab all the reference data for other dropdown/checklistboxes on this page
         Load_OwnershipTypes()
