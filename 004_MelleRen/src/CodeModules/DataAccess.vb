@@ -133,6 +133,15 @@ Module DataAccess
         End Try
     End Function
     ''' <summary>
+    ''' mogowin.mdb under DATA_PATH, or under its DT\PR subfolder when it is there only, as
+    ''' DataPath_Is_Valid accepts.
+    ''' </summary>
+    Private Function MogowinPath() As String
+        Dim A As String = Shlwapi_Paths.AddBackslash(DATA_PATH) & "mogowin.mdb"
+        If Shlwapi_Paths.FileExists(A) Then Return A
+        Return Shlwapi_Paths.AddBackslash(DATA_PATH) & "DT\PR\mogowin.mdb"
+    End Function
+    ''' <summary>
     ''' Sets a Flag Table Option to the given Value and returns a result.  True for success, False for failure.
     ''' </summary>
     ''' <param name="Category">Category Name</param>
@@ -148,9 +157,8 @@ Module DataAccess
     End Function
     Public Function SetFlagTableOption(ByVal Category As String, ByVal FlagName As String, _
       ByVal OptionValue As Integer, ByVal StationSpecific As Boolean) As Boolean
-        ' Each call builds its own connection to mogowin.mdb under DATA_PATH, or under its DT\PR
-        ' subfolder when it is there only, as DataPath_Is_Valid accepts.
-        Dim CN As New OleDbConnection(Connect_Jet40(Shlwapi_Paths.AddBackslash(DATA_PATH) & IIf(Shlwapi_Paths.FileExists(Shlwapi_Paths.AddBackslash(DATA_PATH) & "mogowin.mdb"), "", "DT\PR\") & "mogowin.mdb"))
+        ' Each call builds its own connection to mogowin.mdb (see MogowinPath).
+        Dim CN As New OleDbConnection(Connect_Jet40(MogowinPath()))
         Dim R As Boolean
         Dim SQL As String
 
@@ -197,7 +205,7 @@ Module DataAccess
     ''' <remarks></remarks>
     Public Function SetFlagTableOption(ByVal Category As String, ByVal FlagName As String, _
       ByVal OptionValue As String, ByVal StationSpecific As Boolean) As Boolean
-        Dim CN As New OleDbConnection(Connect_Jet40(Shlwapi_Paths.AddBackslash(DATA_PATH) & IIf(Shlwapi_Paths.FileExists(Shlwapi_Paths.AddBackslash(DATA_PATH) & "mogowin.mdb"), "", "DT\PR\") & "mogowin.mdb"))
+        Dim CN As New OleDbConnection(Connect_Jet40(MogowinPath()))
         Dim R As Boolean
         Dim SQL As String
 
