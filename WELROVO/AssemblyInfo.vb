@@ -9,12 +9,12 @@ Public Class AssemblyInfo
     End Sub
     Public ReadOnly Property AsmName() As String
         Get
-            Return myType.Assembly.GetName.Name.ToString
+            Return myType.Assembly.GetName.Name
         End Get
     End Property
     Public ReadOnly Property AsmFQName() As String
         Get
-            Return myType.Assembly.GetName.FullName.ToString
+            Return myType.Assembly.GetName.FullName
         End Get
     End Property
     Public ReadOnly Property CodeBase() As String

@@ -147,7 +147,7 @@ Public Module JetDataAccess
             SQL = "INSERT INTO FlagTable " & _
                  "(OffLocID, FlaCat, FlaNam, FlaFla, FlaMem) " & _
                  "VALUES " & _
-                 "(-1, '" & sqlCategory & "', '" & sqlFlagName & "', " & CInt(OptionValue) & ", NULL);"
+                 "(-1, '" & sqlCategory & "', '" & sqlFlagName & "', " & OptionValue & ", NULL);"
             bResult = Issue_NonQuery_Command(OLECN, SQL)
 
         Catch ex As Exception
