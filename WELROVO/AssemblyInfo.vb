@@ -91,8 +91,7 @@ Public Class AssemblyInfo
     End Property
     Public ReadOnly Property FrameworkPath() As String
         Get
-            Dim t2 As Type = GetType(Object)
-            Dim S As String = Regex.Replace(t2.Assembly.CodeBase, "mscorlib.dll", "")
+            Dim S As String = Regex.Replace(GetType(Object).Assembly.CodeBase, "mscorlib.dll", "")
             S = Regex.Replace(S, "file:///", "")
             Return S
         End Get

@@ -53,19 +53,16 @@ Public Module InputValidation
         Return bIsValid
     End Function
     Public Function CheckDate(ByVal D As Date) As Boolean
-        Dim bIsValid As Boolean = DateIsValid(D, False)
-        Return bIsValid
+        Return DateIsValid(D, False)
     End Function
     Public Function CheckDate(ByVal D As Date, ByVal bAllowFutureDates As Boolean) As Boolean
-        Dim bIsValid As Boolean = DateIsValid(D, bAllowFutureDates)
-        Return bIsValid
+        Return DateIsValid(D, bAllowFutureDates)
     End Function
     ''' <summary>
     ''' Future birth dates are rejected.
     ''' </summary>
     Public Function CheckBirthDate(ByVal BirthDate As Date) As Boolean
-        Dim bIsValid As Boolean = DateIsValid(BirthDate, False)
-        Return bIsValid
+        Return DateIsValid(BirthDate, False)
     End Function
     Public Function FormatSSN(ByVal SSN As String) As String
         ' returns SSN with format ###-##-####
@@ -124,8 +121,7 @@ Public Module InputValidation
         ' With "-" as the bad character, the pattern is ([\-]), so only literal hyphens are
         ' removed.
         Dim r As New Regex("([" & ClassCharacters & "])")
-        Dim CleanString As String = r.Replace(DirtyString, "")
-        Return CleanString
+        Return r.Replace(DirtyString, "")
     End Function
     Private Function StringIsValid(ByVal S As String) As Boolean
         ' In VB, comparing a String with Nothing is also true for "", so the empty string counts

@@ -11,30 +11,27 @@ Public Module JetDataAccess
     ' Also contains code that returns useful ConnectionStrings.
 
     Public Function Connect_Jet40(ByVal sDatabasePathName As String) As String
-        Dim Connect_string As String
         ' Passwords are fetched only while AccessPassword is still empty.
         If AccessPassword = "" Then GetPasswords()
         ' In Jet OLE DB, Locking Mode 1 selects row-level locking.
-        Connect_string = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
+        Connect_Jet40 = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
                         "Data Source=" & sDatabasePathName & ";" & _
                         "Jet OLEDB:Database Locking Mode=1;" & _
                         "Jet OLEDB:Database Password=" & AccessPassword
-        Connect_Jet40 = Connect_string
     End Function
     Public Sub Add_Jet40_Column(ByVal CN As OleDbConnection, ByVal TableName As String, ByVal FieldName As String, ByVal FieldType As OleDbType, ByVal CreateIndex As Boolean)
         Dim SQL As String
-        Dim bResult As Boolean
 
         SQL = "ALTER Table [" & TableName & "] " & "Add COLUMN [" & FieldName & "] " & DataType_2_Jet40SQL(FieldType) & ";"
         ' Issue_NonQuery_Command returns False instead of throwing. An existing column is skipped
         ' quietly, and the index step still runs.
-        bResult = Issue_NonQuery_Command(CN, SQL)
+        Issue_NonQuery_Command(CN, SQL)
         ' DoEvents pumps window messages, so UI event handlers can run between the DDL steps.
         Application.DoEvents()
 
         If CreateIndex Then
             SQL = "CREATE INDEX [IX_" & FieldName & "] ON [" & TableName & "] ([" & FieldName & "])"
-            bResult = Issue_NonQuery_Command(CN, SQL)
+            Issue_NonQuery_Command(CN, SQL)
             Application.DoEvents()
         End If
 
