@@ -868,14 +868,14 @@ Namespace WELROVO.Windows.Data
             Dim TextBuf As String = Text.Replace(",", " ").Trim
             If TextBuf = String.Empty Then Exit Sub
 
-            Dim Stgt As Integer = 0
+            Dim ZipStarted As Integer = 0
             ' Zip is the first unbroken run of digits and hyphens anywhere in Text. The scan stops
             ' at the first other character after that run begins.
             For I = 0 To Text.Length - 1
                 If "0123456789-".IndexOf(Text.Substring(I, 1)) > -1 Then
                     Zip &= Text.Substring(I, 1)
-                    Stgt = -1
-                ElseIf Stgt <> 0 Then
+                    ZipStarted = -1
+                ElseIf ZipStarted <> 0 Then
                     Exit For
                 End If
             Next I
