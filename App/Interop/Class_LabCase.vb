@@ -483,8 +483,7 @@ Public Class Patient
         Get
             ' A Nothing name part concatenates as empty, so with neither name set this returns a
             ' single space.
-            Dim Ret As String = _FirstName & " " & _LastName
-            Return Ret
+            Return _FirstName & " " & _LastName
         End Get
     End Property
     Public Property BirthDay() As DateTime
