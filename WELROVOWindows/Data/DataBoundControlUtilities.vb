@@ -22,11 +22,11 @@ Namespace Data
                 If DBConn Is Nothing Then Return False
                 If DBConn.ConnectionString = "" Then Return False
                 If .DBSource = "" Then Return False
-                ' Connected is True when the connection was closed on entry. Only then does this
+                ' OpenedHere is True when the connection was closed on entry. Only then does this
                 ' method open it here and close it at the end, so a connection the caller already
                 ' opened stays open.
-                Dim Connected As Boolean = (DBConn.State = ConnectionState.Closed)
-                If Connected Then DBConn.Open()
+                Dim OpenedHere As Boolean = (DBConn.State = ConnectionState.Closed)
+                If OpenedHere Then DBConn.Open()
 
                 Dim SQL As String
                 Dim SQLSource As String = "FROM " & .DBSource & " "
@@ -116,7 +116,7 @@ Namespace Data
                     DBAdapter.Update(DBTable.Select(Nothing, Nothing, DataViewRowState.Added Or DataViewRowState.ModifiedCurrent))
                 End If
 
-                If Connected Then DBConn.Close()
+                If OpenedHere Then DBConn.Close()
             End With
             Return True
         End Function
@@ -229,15 +229,15 @@ Namespace Data
 			Dim DBConn As OleDbConnection = dbcUserControl.Connection
             If DBConn Is Nothing Then Return False
             If DBConn.ConnectionString = "" Then Return False
-            Dim Connected As Boolean = (DBConn.State = ConnectionState.Closed)
-            If Connected Then DBConn.Open()
+            Dim OpenedHere As Boolean = (DBConn.State = ConnectionState.Closed)
+            If OpenedHere Then DBConn.Open()
 
             Dim DBCmd As New OleDbCommand(SQL, DBConn)
             Dim DBReader As OleDbDataReader = Nothing
             DBCmd.CommandType = CommandType.Text
 
             Try
-                If Connected Then
+                If OpenedHere Then
                     ' CloseConnection makes closing the reader also close the connection this
                     ' method opened.
                     DBReader = DBCmd.ExecuteReader(CommandBehavior.CloseConnection)
@@ -254,7 +254,7 @@ Namespace Data
                 Return False
             Finally
                 If DBReader IsNot Nothing Then DBReader.Close()
-                If DBReader Is Nothing AndAlso Connected Then DBConn.Close()
+                If DBReader Is Nothing AndAlso OpenedHere Then DBConn.Close()
             End Try
             Return False
 		End Function
@@ -269,9 +269,9 @@ Namespace Data
             If DBConn Is Nothing Then Return False
             If DBConn.ConnectionString = "" Then Return False
 
-            Dim Connected As Boolean = (DBConn.State = ConnectionState.Closed)
+            Dim OpenedHere As Boolean = (DBConn.State = ConnectionState.Closed)
             Try
-                If Connected Then DBConn.Open()
+                If OpenedHere Then DBConn.Open()
                 Dim DBCmd As New OleDbCommand(SQL, DBConn)
                 DBCmd.CommandType = CommandType.Text
                 ' True only when at least one row was affected. Errors are shown to the user and
@@ -280,7 +280,7 @@ Namespace Data
             Catch ex As Exception
                 StandardCode.DisplayErrorMessage(ex)
             Finally
-                If Connected Then DBConn.Close()
+                If OpenedHere Then DBConn.Close()
             End Try
             Return False
 		End Function
@@ -293,16 +293,16 @@ Namespace Data
             If DBConn Is Nothing Then Return False
             If DBConn.ConnectionString = "" Then Return False
 
-            Dim Connected As Boolean = (DBConn.State = ConnectionState.Closed)
+            Dim OpenedHere As Boolean = (DBConn.State = ConnectionState.Closed)
             Try
-                If Connected Then DBConn.Open()
+                If OpenedHere Then DBConn.Open()
                 Dim DBCmd As New OleDbCommand(SQL, DBConn)
                 DBCmd.CommandType = CommandType.Text
                 Return (DBCmd.ExecuteNonQuery <> 0)
             Catch ex As Exception
                 StandardCode.DisplayErrorMessage(ex)
             Finally
-                If Connected Then DBConn.Close()
+                If OpenedHere Then DBConn.Close()
             End Try
             Return False
 		End Function
@@ -314,8 +314,8 @@ Namespace Data
 			Dim DBConn As OleDbConnection = dbcUserControl.Connection
             If DBConn Is Nothing Then Return Nothing
             If DBConn.ConnectionString = "" Then Return Nothing
-            Dim Connected As Boolean = (DBConn.State = ConnectionState.Closed)
-            If Connected Then DBConn.Open()
+            Dim OpenedHere As Boolean = (DBConn.State = ConnectionState.Closed)
+            If OpenedHere Then DBConn.Open()
 
             Dim DBCmd As New OleDbCommand(SQL, DBConn)
 			DBCmd.CommandType = CommandType.Text
@@ -328,7 +328,7 @@ Namespace Data
             Catch ex As Exception
                 DBSet = Nothing
             End Try
-            If Connected Then DBConn.Close()
+            If OpenedHere Then DBConn.Close()
             Return DBSet
 		End Function
 
@@ -345,13 +345,13 @@ Namespace Data
 			Dim DBConn As OleDbConnection = dbcUserControl.Connection
             If DBConn Is Nothing Then Return Nothing
             If DBConn.ConnectionString = "" Then Return Nothing
-            Dim Connected As Boolean = (DBConn.State = ConnectionState.Closed)
-            If Connected Then DBConn.Open()
+            Dim OpenedHere As Boolean = (DBConn.State = ConnectionState.Closed)
+            If OpenedHere Then DBConn.Open()
 
             Dim DBCmd As New OleDbCommand(SQL, DBConn)
 			Dim DBReader As OleDbDataReader
 			DBCmd.CommandType = CommandType.Text
-            If Connected Then
+            If OpenedHere Then
                 DBReader = DBCmd.ExecuteReader(CommandBehavior.CloseConnection)
             Else
                 DBReader = DBCmd.ExecuteReader
