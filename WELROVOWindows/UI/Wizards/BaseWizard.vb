@@ -1,6 +1,3 @@
-Imports WELROVO.Windows.UI.Wizards.Pages
-
-
 Namespace UI.Wizards
 Public Class BaseWizard
     Inherits WELROVO.Windows.UI.BaseForm
