@@ -838,40 +838,40 @@ Partial Friend Class fCheckOut
             Return List.IndexOf([Step])
         End Function
         Public Function IndexOf(ByVal ViewerFrame As TaskFrame) As Integer
-            Dim Enum1 As Int32
+            Dim Index As Int32
             Dim thisStep As CheckInOutStep
-            For Enum1 = 0 To List.Count - 1
+            For Index = 0 To List.Count - 1
                 ' Should not be able to add non-Tabs,
                 ' But in case we can, compare returns false.
-                thisStep = CType(List(Enum1), CheckInOutStep)
+                thisStep = CType(List(Index), CheckInOutStep)
                 If thisStep.ViewerFrame Is ViewerFrame Then
-                    Return Enum1
+                    Return Index
                 End If
             Next
             Return -1
         End Function
         Public Function IndexOf(ByVal EditorPage As ctlEditDB) As Integer
-            Dim Enum1 As Int32
+            Dim Index As Int32
             Dim thisStep As CheckInOutStep
-            For Enum1 = 0 To List.Count - 1
+            For Index = 0 To List.Count - 1
                 ' Should not be able to add non-Tabs,
                 ' But in case we can, compare returns false.
-                thisStep = CType(List(Enum1), CheckInOutStep)
+                thisStep = CType(List(Index), CheckInOutStep)
                 If thisStep.EditorPage Is EditorPage Then
-                    Return Enum1
+                    Return Index
                 End If
             Next
             Return -1
         End Function
         Public Function IndexOf(ByVal ViewerPage As ctlDisplayDB) As Integer
-            Dim Enum1 As Int32
+            Dim Index As Int32
             Dim thisStep As CheckInOutStep
-            For Enum1 = 0 To List.Count - 1
+            For Index = 0 To List.Count - 1
                 ' Should not be able to add non-Tabs,
                 ' But in case we can, compare returns false.
-                thisStep = CType(List(Enum1), CheckInOutStep)
+                thisStep = CType(List(Index), CheckInOutStep)
                 If thisStep.ViewerPage Is ViewerPage Then
-                    Return Enum1
+                    Return Index
                 End If
             Next
             Return -1
@@ -884,36 +884,36 @@ Partial Friend Class fCheckOut
         ''' Contains overloads.
         ''' </summary>
         Public Function Contains(ByVal ViewerFrame As TaskFrame) As Boolean
-            Dim Enum1 As Int32
+            Dim Index As Int32
             Dim thisStep As CheckInOutStep
-            For Enum1 = 0 To List.Count - 1
+            For Index = 0 To List.Count - 1
                 ' Should not be able to add non-Tabs,
                 ' But in case we can, compare returns false.
-                thisStep = CType(List(Enum1), CheckInOutStep)
+                thisStep = CType(List(Index), CheckInOutStep)
                 If thisStep.ViewerFrame Is ViewerFrame Then
                     Return True
                 End If
             Next
         End Function
         Public Function Contains(ByVal EditorPage As ctlEditDB) As Boolean
-            Dim Enum1 As Int32
+            Dim Index As Int32
             Dim thisStep As CheckInOutStep
-            For Enum1 = 0 To List.Count - 1
+            For Index = 0 To List.Count - 1
                 ' Should not be able to add non-Tabs,
                 ' But in case we can, compare returns false.
-                thisStep = CType(List(Enum1), CheckInOutStep)
+                thisStep = CType(List(Index), CheckInOutStep)
                 If thisStep.EditorPage Is EditorPage Then
                     Return True
                 End If
             Next
         End Function
         Public Function Contains(ByVal ViewerPage As ctlDisplayDB) As Boolean
-            Dim Enum1 As Int32
+            Dim Index As Int32
             Dim thisStep As CheckInOutStep
-            For Enum1 = 0 To List.Count - 1
+            For Index = 0 To List.Count - 1
                 ' Should not be able to add non-Tabs,
                 ' But in case we can, compare returns false.
-                thisStep = CType(List(Enum1), CheckInOutStep)
+                thisStep = CType(List(Index), CheckInOutStep)
                 If thisStep.ViewerPage Is ViewerPage Then
                     Return True
                 End If
