@@ -218,7 +218,7 @@ Partial Friend Class fCheckOut
 
     ''Code we redefine for all the types of events we want to expose
     Private Sub ViewerEvents_Add(ByRef Viewer As ctlDisplayDB)
-        With CType(Viewer, ctlDisplayDB)
+        With Viewer
             'Before any code can reliably be added or removed from 
             'an object's AddHandler or RemoveHandler calls they have to be consistent!
 
@@ -233,7 +233,7 @@ Partial Friend Class fCheckOut
 
     'Code we define for all the types of events we want to cancel
     Private Sub ViewerEvents_Remove(ByRef Viewer As ctlDisplayDB)
-        With CType(Viewer, ctlDisplayDB)
+        With Viewer
             'Before any code can reliably be added or removed from 
             'an object's AddHandler or RemoveHandler calls they have to be consistent!
 
@@ -249,7 +249,7 @@ Partial Friend Class fCheckOut
     ''Code we redefine for all the types of events we want to expose
 
     Private Sub EditorEvents_Add(ByRef Editor As ctlEditDB)
-        With CType(Editor, ctlEditDB)
+        With Editor
             Dim ExEvt As HandledEvents = .ExposedEvents
             'Before any code can reliably be added or removed from 
             'an object's AddHandler or RemoveHandler calls they have to be consistent!
@@ -307,7 +307,7 @@ Partial Friend Class fCheckOut
 
     ''Code we define for all the types of events we want to cancel
     Private Sub EditorEvents_Remove(ByRef Editor As ctlEditDB)
-        With CType(Editor, ctlEditDB)
+        With Editor
             Dim ExEvt As HandledEvents = .ExposedEvents
             'Before any code can reliably be added or removed from 
             'an object's AddHandler or RemoveHandler calls they have to be consistent!
