@@ -175,16 +175,16 @@ Namespace UI.Controls
             ' record or folder of a save that is still running.
             ' A background thread does not keep the process alive on exit, so a save still running
             ' at shutdown can be cut off.
-            Dim TrdUpd As New Threading.Thread(Sub()
+            Dim UpdateThread As New Threading.Thread(Sub()
                                                    SyncLock SaveLock
                                                        Me.DataLocation = DataLocation
                                                        Me.RecordID = RecordID
                                                        SaveDataAsync()
                                                    End SyncLock
                                                End Sub)
-            With TrdUpd
+            With UpdateThread
                 .IsBackground = True
-                TrdUpd.Name = Me.Name & "Update"
+                UpdateThread.Name = Me.Name & "Update"
                 .Priority = AsyncLoadPriority
                 .Start()
             End With
