@@ -28,10 +28,7 @@ Namespace UI.Controls
             'Table -> PATABLE
             'ID Field -> (pID)
 
-            Dim SqlStr As String
-            SqlStr = "SELECT PATABLE.pLASNAM AS LastName, PATABLE.pFIRNAM AS FirstName, PATABLE.pTTL AS Title, PATABLE.pADD1 AS Address, PATABLE.pCIT AS City, PATABLE.pSTA AS State, PATABLE.pZIP AS Zip, PATABLE.pHomPho1 AS HomePhone, PATABLE.pHomEma AS HomeEmail, PATABLE.pBusPho1 AS WorkPhone, PATABLE.pBusEma AS WorkEmail, PATABLE.pBIRDAT AS BirthDate, PATABLE.pMEDALE AS MedicalAlert, PATABLE.pSSN AS Social FROM PATABLE WHERE (((PATABLE.pID)=" & RecordID & "))"
-
-            Return SqlStr
+            Return "SELECT PATABLE.pLASNAM AS LastName, PATABLE.pFIRNAM AS FirstName, PATABLE.pTTL AS Title, PATABLE.pADD1 AS Address, PATABLE.pCIT AS City, PATABLE.pSTA AS State, PATABLE.pZIP AS Zip, PATABLE.pHomPho1 AS HomePhone, PATABLE.pHomEma AS HomeEmail, PATABLE.pBusPho1 AS WorkPhone, PATABLE.pBusEma AS WorkEmail, PATABLE.pBIRDAT AS BirthDate, PATABLE.pMEDALE AS MedicalAlert, PATABLE.pSSN AS Social FROM PATABLE WHERE (((PATABLE.pID)=" & RecordID & "))"
 
         End Function
 
