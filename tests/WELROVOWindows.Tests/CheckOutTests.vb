@@ -356,7 +356,7 @@ Public Class CheckOutTests
                     FollowLink(frm, "lnkAging")
                     FollowLink(frm, "lnkRecalc")
                     ClickFrame(frm, 1)
-                    FollowLink(frm, "lnkGotoPatientInfo")
+                    FollowLink(frm, "lnkGotoFamilyTable")
                     Assert.True(frm.Visible)
                     ClickFrame(frm, 4)
                     Assert.Equal("Cleaning", Find(Of ListView)(Page(frm), "lvAppointments").Items(0).SubItems(2).Text)

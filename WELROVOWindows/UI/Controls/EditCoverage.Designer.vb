@@ -17,7 +17,7 @@ Partial Class EditCoverage
 
     Friend WithEvents stName As WELROVO.Windows.UI.Controls.SectionTitle
     Friend WithEvents stContact As WELROVO.Windows.UI.Controls.SectionTitle
-    Friend WithEvents lnkGotoPatientInfo As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkGotoFamilyTable As System.Windows.Forms.LinkLabel
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents cboSecCov As WELROVO.Windows.UI.Controls.DataBoundComboBox
@@ -72,7 +72,7 @@ Partial Class EditCoverage
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.stName = New WELROVO.Windows.UI.Controls.SectionTitle()
         Me.stContact = New WELROVO.Windows.UI.Controls.SectionTitle()
-        Me.lnkGotoPatientInfo = New System.Windows.Forms.LinkLabel()
+        Me.lnkGotoFamilyTable = New System.Windows.Forms.LinkLabel()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.Label10 = New System.Windows.Forms.Label()
         Me.cboSecCov = New WELROVO.Windows.UI.Controls.DataBoundComboBox()
@@ -147,18 +147,18 @@ Partial Class EditCoverage
         Me.stContact.TabStop = False
         Me.stContact.TitleText = "Secondary Coverage"
         '
-        'lnkGotoPatientInfo
+        'lnkGotoFamilyTable
         '
-        Me.lnkGotoPatientInfo.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lnkGotoPatientInfo.LinkArea = New System.Windows.Forms.LinkArea(1, 17)
-        Me.lnkGotoPatientInfo.Location = New System.Drawing.Point(112, 488)
-        Me.lnkGotoPatientInfo.Name = "lnkGotoPatientInfo"
-        Me.lnkGotoPatientInfo.Size = New System.Drawing.Size(473, 16)
-        Me.lnkGotoPatientInfo.TabIndex = 16
-        Me.lnkGotoPatientInfo.TabStop = True
-        Me.lnkGotoPatientInfo.Text = "[Open Family Table]"
-        Me.lnkGotoPatientInfo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.lnkGotoPatientInfo.VisitedLinkColor = System.Drawing.Color.Blue
+        Me.lnkGotoFamilyTable.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lnkGotoFamilyTable.LinkArea = New System.Windows.Forms.LinkArea(1, 17)
+        Me.lnkGotoFamilyTable.Location = New System.Drawing.Point(112, 488)
+        Me.lnkGotoFamilyTable.Name = "lnkGotoFamilyTable"
+        Me.lnkGotoFamilyTable.Size = New System.Drawing.Size(473, 16)
+        Me.lnkGotoFamilyTable.TabIndex = 16
+        Me.lnkGotoFamilyTable.TabStop = True
+        Me.lnkGotoFamilyTable.Text = "[Open Family Table]"
+        Me.lnkGotoFamilyTable.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lnkGotoFamilyTable.VisitedLinkColor = System.Drawing.Color.Blue
         '
         'Label9
         '
@@ -776,7 +776,7 @@ Partial Class EditCoverage
         Me.Controls.Add(Me.cboSecCov)
         Me.Controls.Add(Me.Label10)
         Me.Controls.Add(Me.Label9)
-        Me.Controls.Add(Me.lnkGotoPatientInfo)
+        Me.Controls.Add(Me.lnkGotoFamilyTable)
         Me.Controls.Add(Me.stContact)
         Me.Controls.Add(Me.stName)
         Me.Name = "EditCoverage"

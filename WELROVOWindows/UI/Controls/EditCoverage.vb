@@ -158,7 +158,7 @@ Friend NotInheritable Class EditCoverage
 
     End Sub
 
-    Private Sub lnkGotoPatientInfo_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkGotoPatientInfo.LinkClicked
+    Private Sub lnkGotoFamilyTable_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkGotoFamilyTable.LinkClicked
         Me.FireLinkClicked(LinkRequestTypes.FamilyTable)
     End Sub
 
