@@ -2,7 +2,6 @@
 
 Imports System.Runtime.InteropServices.Marshal
 Imports MelleRen.UI.Controls
-Imports MelleRen.UI.WizardControls
 
 #End Region
 

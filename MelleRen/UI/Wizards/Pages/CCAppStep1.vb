@@ -1,4 +1,3 @@
-Imports MelleRen.Utils
 Imports MelleRen.Data
 Imports MelleRen.UI
 

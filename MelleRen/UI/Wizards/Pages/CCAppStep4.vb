@@ -1,7 +1,6 @@
 Option Strict On
 Option Explicit On
  
-Imports MelleRen.Business
 Imports MelleRen.Data
 
 Namespace UI.Wizards.Pages
