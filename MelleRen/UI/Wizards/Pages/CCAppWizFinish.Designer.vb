@@ -21,7 +21,7 @@ Partial Class CCAppWizFinish
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.lblTitle = New System.Windows.Forms.Label
         Me.Panel2 = New System.Windows.Forms.Panel
-        Me.lblBlahBlah = New System.Windows.Forms.Label
+        Me.lblMessage = New System.Windows.Forms.Label
         Me.pd = New MelleRen.UI.Components.WELROVOPrintDocument
         Me.ppDialog = New MelleRen.UI.Dialogs.WELROVOPrintPreviewDialog
         Me.Panel1.SuspendLayout()
@@ -54,7 +54,7 @@ Partial Class CCAppWizFinish
         '
         'Panel2
         '
-        Me.Panel2.Controls.Add(Me.lblBlahBlah)
+        Me.Panel2.Controls.Add(Me.lblMessage)
         Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel2.DockPadding.Left = 20
         Me.Panel2.DockPadding.Right = 20
@@ -63,19 +63,19 @@ Partial Class CCAppWizFinish
         Me.Panel2.Size = New System.Drawing.Size(296, 232)
         Me.Panel2.TabIndex = 0
         '
-        'lblBlahBlah
+        'lblMessage
         '
-        Me.lblBlahBlah.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.lblMessage.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lblBlahBlah.BackColor = System.Drawing.Color.Transparent
-        Me.lblBlahBlah.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblBlahBlah.Location = New System.Drawing.Point(0, 56)
-        Me.lblBlahBlah.Name = "lblBlahBlah"
-        Me.lblBlahBlah.Size = New System.Drawing.Size(296, 152)
-        Me.lblBlahBlah.TabIndex = 0
-        Me.lblBlahBlah.Text = "Label2"
-        Me.lblBlahBlah.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblMessage.BackColor = System.Drawing.Color.Transparent
+        Me.lblMessage.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMessage.Location = New System.Drawing.Point(0, 56)
+        Me.lblMessage.Name = "lblMessage"
+        Me.lblMessage.Size = New System.Drawing.Size(296, 152)
+        Me.lblMessage.TabIndex = 0
+        Me.lblMessage.Text = "Label2"
+        Me.lblMessage.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'ppDialog
         '
@@ -113,7 +113,7 @@ Partial Class CCAppWizFinish
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents lblTitle As System.Windows.Forms.Label
-    Friend WithEvents lblBlahBlah As System.Windows.Forms.Label
+    Friend WithEvents lblMessage As System.Windows.Forms.Label
     Friend WithEvents pd As MelleRen.UI.Components.WELROVOPrintDocument
     Friend WithEvents ppDialog As MelleRen.UI.Dialogs.WELROVOPrintPreviewDialog
 

@@ -9,13 +9,13 @@ Friend Class CCAppWizFinish
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
-        Dim strBlah As String
+        Dim strMessage As String
         ' The designer text of this label is only a placeholder, so the message is set here after
         ' InitializeComponent.
-        strBlah = "Congratulations! You have just completed the SOLDAVIK merchant application." & vbCrLf & vbCrLf
+        strMessage = "Congratulations! You have just completed the SOLDAVIK merchant application." & vbCrLf & vbCrLf
         ' Doubled quotes put literal quote marks around the page name.
-        strBlah &= "Please follow the ""SOLDAVIK Application Instructions"" page provided on the print out."
-        lblBlahBlah.Text = strBlah
+        strMessage &= "Please follow the ""SOLDAVIK Application Instructions"" page provided on the print out."
+        lblMessage.Text = strMessage
 
     End Sub
 

@@ -6,12 +6,12 @@ Friend Class CCAppWizWelcome
     Inherits MelleRen.UI.Wizards.BaseWizardPage
 
     Friend WithEvents lblTitle As System.Windows.Forms.Label
-    Friend WithEvents lblBlahBlah As System.Windows.Forms.Label
+    Friend WithEvents lblMessage As System.Windows.Forms.Label
 
     Public Sub New()
         MyBase.New()
         Me.lblTitle = New System.Windows.Forms.Label
-        Me.lblBlahBlah = New System.Windows.Forms.Label
+        Me.lblMessage = New System.Windows.Forms.Label
         Me.SuspendLayout()
         Me.lblTitle.BackColor = System.Drawing.Color.Transparent
         Me.lblTitle.Dock = System.Windows.Forms.DockStyle.Top
@@ -19,17 +19,17 @@ Friend Class CCAppWizWelcome
         Me.lblTitle.Name = "lblTitle"
         Me.lblTitle.Size = New System.Drawing.Size(336, 64)
         Me.lblTitle.Text = "Welcome to the SOLDAVIK Credit Card Processing Application Wizard"
-        Me.lblBlahBlah.BackColor = System.Drawing.Color.Transparent
-        Me.lblBlahBlah.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.lblBlahBlah.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblBlahBlah.Name = "lblBlahBlah"
-        Me.lblBlahBlah.Text = "This wizard collects the information for your SOLDAVIK merchant account application. " & _
+        Me.lblMessage.BackColor = System.Drawing.Color.Transparent
+        Me.lblMessage.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblMessage.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMessage.Name = "lblMessage"
+        Me.lblMessage.Text = "This wizard collects the information for your SOLDAVIK merchant account application. " & _
             "You sign in with a login and password of your own; everything you enter is encrypted with that " & _
             "password and kept on this computer only." & vbCrLf & vbCrLf & _
             "When you are done, the application is printed for you to sign and send." & vbCrLf & vbCrLf & _
             "Click Next to continue."
         Me.BackColor = System.Drawing.SystemColors.Window
-        Me.Controls.Add(Me.lblBlahBlah)
+        Me.Controls.Add(Me.lblMessage)
         Me.Controls.Add(Me.lblTitle)
         Me.DockPadding.All = 20
         Me.Name = "CCAppWizWelcome"
