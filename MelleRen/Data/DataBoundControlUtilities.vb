@@ -32,8 +32,8 @@ Friend Class DataBoundControlUtilities
             Return False
         End If
 
-        Dim bAlreadyOpen As Boolean = dbConnection.State = ConnectionState.Closed
-        If bAlreadyOpen Then
+        Dim bWasClosed As Boolean = dbConnection.State = ConnectionState.Closed
+        If bWasClosed Then
             dbConnection.Open()
         End If
 
@@ -120,7 +120,7 @@ Friend Class DataBoundControlUtilities
             dbAdapter.Update(theTable.Select(Nothing, Nothing, DataViewRowState.Added Or DataViewRowState.ModifiedCurrent))
         End If
 
-        If bAlreadyOpen Then
+        If bWasClosed Then
             dbConnection.Close()
         End If
 
