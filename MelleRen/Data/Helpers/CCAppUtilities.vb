@@ -192,8 +192,8 @@ Friend Class CCAppUtilities
         theConnection.Close()
         theCMD = Nothing
 
-        Dim dummy As String
-        Return CheckLogin(UserName, Password, Nothing, dummy)
+        Dim ReturnedHint As String
+        Return CheckLogin(UserName, Password, Nothing, ReturnedHint)
     End Function
 
     Private Function IsPasswordStrong(ByVal password As String) As Boolean
