@@ -18,7 +18,7 @@ Friend Class DataBoundControlUtilities
         End If
 
         'Cache the Form Object as IDataBoundForm
-        Dim iDBform As IDataBoundForm = CType(WinForm, IDataBoundForm)
+        Dim iDBform As IDataBoundForm = WinForm
         'Cache the Database connection object
         Dim dbConnection As OleDb.OleDbConnection = iDBform.DBConnection
 

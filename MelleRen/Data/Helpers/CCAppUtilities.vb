@@ -242,13 +242,13 @@ Friend Class CCAppUtilities
     Public Function LoadData(ByVal CurStep As BaseCCAppStep) As Boolean
         Dim dbCU As New DataBoundControlUtilities()
 
-        Return dbCU.LoadDBForm(CType(CType(CurStep, ContainerControl).ParentForm, BaseForm))
+        Return dbCU.LoadDBForm(CType(CurStep.ParentForm, BaseForm))
     End Function
 
     Public Function SaveData(ByVal CurStep As BaseCCAppStep) As Boolean
         Dim dbCU As New DataBoundControlUtilities()
 
-        Return dbCU.SaveDBForm(CType(CType(CurStep, ContainerControl).ParentForm, BaseForm))
+        Return dbCU.SaveDBForm(CType(CurStep.ParentForm, BaseForm))
 
     End Function
 

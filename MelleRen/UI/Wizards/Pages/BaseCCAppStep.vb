@@ -88,10 +88,10 @@ Friend Class BaseCCAppStep
             If TypeOf Controls.Item(iControl) Is IFormattedControl Then
                 With CType(Controls.Item(iControl), IFormattedControl)
                     If Not .Visible OrElse .IsValid Then
-                        ToolTip1.SetToolTip(CType(Controls(iControl), Control), "")
+                        ToolTip1.SetToolTip(Controls(iControl), "")
                         Controls.Item(iControl).ForeColor = Color.Black
                     Else
-                        ToolTip1.SetToolTip(CType(Controls(iControl), Control), .FormatErrorText)
+                        ToolTip1.SetToolTip(Controls(iControl), .FormatErrorText)
                         Controls.Item(iControl).ForeColor = Color.Red
                         bRetVal = False
                     End If

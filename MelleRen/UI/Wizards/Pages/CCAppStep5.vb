@@ -44,7 +44,7 @@ Friend Class CCAppStep5
 
 #Region "Events"
 	Private Sub rbYesNo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbYes.CheckedChanged, rbNo.CheckedChanged
-		contOldProc.Enabled = CBool(rbYes.Checked)
+		contOldProc.Enabled = rbYes.Checked
 
         txtAnnVol.Required = contOldProc.Enabled
         txtAvgTic.Required = contOldProc.Enabled
