@@ -42,8 +42,7 @@ Module CCAppCode
                         S = CurrentAssembly.Title & " was unable to locate your copy of WELROVO Windows. " & _
                           "Please run this program from the WELROVO Windows folder or specify path to WELROVO " & _
                           "Windows through the command line."
-                        ' 64 is the information icon and 16 below is the critical icon.
-                        MsgBox(S, 64, CurrentAssembly.Title)
+                        MsgBox(S, MsgBoxStyle.Information, CurrentAssembly.Title)
                         Exit Sub
                     End If
                 End If
@@ -64,7 +63,7 @@ Module CCAppCode
         Catch ex As Exception
             MsgBox("The following exception has occured:" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & _
               "Please restart this program and try again. If the problem persists, write down this " & _
-              "message and contact WELROVO Support.", 16, CurrentAssembly.Title)
+              "message and contact WELROVO Support.", MsgBoxStyle.Critical, CurrentAssembly.Title)
         Finally
             ' Also runs after the early Exit Sub, because Finally executes on every path out of
             ' Try.
@@ -103,11 +102,11 @@ Module CCAppCode
     Public Function DataPath_Is_Valid() As Boolean
         Dim A As String
 
-        ' Return 0 means False. A path is valid only when the folder exists and MOGOWIN.MDB is in
+        ' A path is valid only when the folder exists and MOGOWIN.MDB is in
         ' it or in its DT\PR subfolder.
-        If DATA_PATH.Trim = "" Then Return 0
+        If DATA_PATH.Trim = "" Then Return False
         A = RemoveBackslash(DATA_PATH)
-        If Not FolderExists(A) Then Return 0
+        If Not FolderExists(A) Then Return False
         A = AddBackslash(DATA_PATH) & "MOGOWIN.MDB"
         If Not FileExists(A) Then
             A = AddBackslash(DATA_PATH) & "DT\PR\MOGOWIN.MDB"

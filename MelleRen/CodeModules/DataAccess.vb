@@ -115,8 +115,7 @@ Module DataAccess
         Dim CM As OleDbCommand
         Dim C As Boolean
 
-        ' Returning 0 converts to False when there is no connection.
-        If CN Is Nothing Then Return 0
+        If CN Is Nothing Then Return False
         ' Records whether the caller already opened the connection, so that only a connection
         ' opened here is closed again.
         C = CN.State = ConnectionState.Open
