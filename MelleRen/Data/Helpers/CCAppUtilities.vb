@@ -343,7 +343,6 @@ Friend Class CCAppUtilities
 
         Dim theConnection As OleDb.OleDbConnection = CurStep.CCDatabase
         Dim theCMD As OleDb.OleDbCommand
-        Dim DR As System.Data.OleDb.OleDbDataReader
 
         Dim SQLget As String = _
                 "SELECT CCAppTable.*, CCApp2Table.*, CCApp4Table.*, CCApp5Table.*, CCApp6Table.*, CCApp8Table.*, CCApp5_1Table.*  " & _
@@ -354,9 +353,7 @@ Friend Class CCAppUtilities
         theCMD = New OleDb.OleDbCommand(SQLget, theConnection)
         theCMD.CommandType = CommandType.Text
 
-        DR = theCMD.ExecuteReader(CommandBehavior.CloseConnection)
-
-        Return DR
+        Return theCMD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
