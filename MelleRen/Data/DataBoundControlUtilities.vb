@@ -32,8 +32,8 @@ Friend Class DataBoundControlUtilities
             Return False
         End If
 
-        Dim bWasClosed As Boolean = dbConnection.State = ConnectionState.Closed
-        If bWasClosed Then
+        Dim OpenedHere As Boolean = dbConnection.State = ConnectionState.Closed
+        If OpenedHere Then
             dbConnection.Open()
         End If
 
@@ -120,7 +120,7 @@ Friend Class DataBoundControlUtilities
             dbAdapter.Update(theTable.Select(Nothing, Nothing, DataViewRowState.Added Or DataViewRowState.ModifiedCurrent))
         End If
 
-        If bWasClosed Then
+        If OpenedHere Then
             dbConnection.Close()
         End If
 

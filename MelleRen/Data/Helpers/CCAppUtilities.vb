@@ -270,8 +270,8 @@ Friend Class CCAppUtilities
                 Return False
             End If
 
-            Dim bWasClosed As Boolean = theConnection.State = ConnectionState.Closed
-            If bWasClosed Then
+            Dim OpenedHere As Boolean = theConnection.State = ConnectionState.Closed
+            If OpenedHere Then
                 theConnection.Open()
             End If
 
@@ -288,7 +288,7 @@ Friend Class CCAppUtilities
             Loop
 
             DR.Close()
-            If bWasClosed Then
+            If OpenedHere Then
                 theConnection.Close()
             End If
 
@@ -310,8 +310,8 @@ Friend Class CCAppUtilities
                 Return False
             End If
 
-            Dim bWasClosed As Boolean = theConnection.State = ConnectionState.Closed
-            If bWasClosed Then
+            Dim OpenedHere As Boolean = theConnection.State = ConnectionState.Closed
+            If OpenedHere Then
                 theConnection.Open()
             End If
 
@@ -328,7 +328,7 @@ Friend Class CCAppUtilities
             Loop
 
             DR.Close()
-            If bWasClosed Then
+            If OpenedHere Then
                 theConnection.Close()
             End If
 
